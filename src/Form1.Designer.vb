@@ -1,0 +1,53 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ContextMenuStrip1 As ContextMenuStrip
+    Friend WithEvents NotifyIcon1 As NotifyIcon
+    Friend WithEvents tbAlert As TabPage
+    Friend WithEvents chkDisplay As CheckBox
+    Friend WithEvents TabControl1 As TabControl
+    Friend WithEvents chkUseSSL As CheckBox
+    Friend WithEvents txtMailFrom As TextBox
+    Friend WithEvents txtSmtpPassword As TextBox
+    Friend WithEvents txtSmtpUserName As TextBox
+    Friend WithEvents txtSmtpServer As TextBox
+    Friend WithEvents txtMailTo As TextBox
+    Friend WithEvents chkByMail As CheckBox
+    Friend WithEvents chkByPopup As CheckBox
+    Friend WithEvents lblServerPort As Label
+    Friend WithEvents lblMailFrom As Label
+    Friend WithEvents lblSmtpPassword As Label
+    Friend WithEvents lblSmtpUserName As Label
+    Friend WithEvents lblSmtpServer As Label
+    Friend WithEvents lblMailTo As Label
+    Friend WithEvents chkChime As CheckBox
+    Friend WithEvents cmdCheckNow As Button
+    Friend WithEvents cmdExit As Button
+    Friend WithEvents cmdStart As Button
+    Friend WithEvents cmdVersion As Button
+    Friend WithEvents cmdSave As Button
+    Friend WithEvents cmdRead As Button
+    Friend WithEvents btnDelete As Button
+    Friend WithEvents btnAdd As Button
+    Friend WithEvents btnEdit As Button
+    Friend WithEvents lblCheckURL As Label
+    Friend WithEvents btnClearLog As Button
+    Friend WithEvents btnShowLog As Button
+    Friend WithEvents chkLog As CheckBox
+    Friend WithEvents tbCheck As TabPage
+    Friend WithEvents lstCheck As ListBox
+    Friend WithEvents btnDown As Button
+    Friend WithEvents btnUp As Button
+    Friend WithEvents btnInsert As Button
+    Friend WithEvents chkWinStartup As CheckBox
+    Friend WithEvents ProgressBar1 As ProgressBar
+    Friend WithEvents lblProgBar As Label
+    Friend WithEvents cmbServerPort As ComboBox
+    Friend WithEvents chkTopMost As CheckBox
+    Friend WithEvents btnOnOff As Button
+    Friend WithEvents chkVersionUp As CheckBox
+    Friend WithEvents lblTip As Label
+    Friend WithEvents lblLogSize As Label
+    Friend WithEvents btnFormat As Button
+    Friend WithEvents lblAlertMethod As Label
+End Class
