@@ -20,7 +20,6 @@ Partial Friend Class Form1
     Dim Thr() As System.Threading.Thread
     Dim LogText As String
     Dim NoUpd As Integer
-    Const AesKey As String = "AES_KEY_PLACEHOLDER"
 #End Region
 
     ''' <summary>
