@@ -532,4 +532,40 @@ Partial Friend Class Form1
         Public dir As Direction
     End Structure
 
+    '巡回中に作成する通知メッセージ
+    Private UpdMsg As String
+    '既定のウェブブラウザーのパス
+    Private DefaultWebBrowser As String
+
+    ''' <summary>
+    ''' 2行の文字単位の編集グラフ。第1添字は新しい行、第2添字は旧い行の文字数で、
+    ''' dist は (0, 0) からの最短経路長、dir はその経路で来た方向。
+    ''' </summary>
+    Private Function MakeEditGraph(ByVal oldStr As String, ByVal newStr As String) As Node(,)
+        Dim graph(newStr.Length, oldStr.Length) As Node
+        For i As Integer = 0 To newStr.Length
+            For j As Integer = 0 To oldStr.Length
+                With graph(i, j)
+                    If i = 0 Then
+                        .dist = j
+                        .dir = Direction.fromLeft
+                    ElseIf j = 0 Then
+                        .dist = i
+                        .dir = Direction.fromAbove
+                    ElseIf newStr(i - 1) = oldStr(j - 1) Then
+                        .dist = graph(i - 1, j - 1).dist
+                        .dir = Direction.fromDiagonal
+                    ElseIf graph(i - 1, j).dist <= graph(i, j - 1).dist Then
+                        .dist = graph(i - 1, j).dist + 1
+                        .dir = Direction.fromAbove
+                    Else
+                        .dist = graph(i, j - 1).dist + 1
+                        .dir = Direction.fromLeft
+                    End If
+                End With
+            Next
+        Next
+        Return graph
+    End Function
+
 End Class

@@ -47,6 +47,8 @@ Partial Friend Class Form1
         End Try
     End Sub
 
+    <Runtime.InteropServices.DllImport("shell32.dll")> Private Shared Function FindExecutable(ByVal lpFile As String, ByVal lpDirectory As String, ByVal lpResult As StringBuilder) As Long
+    End Function
     Private Function FindExeFile(fileName As String) As String
         Dim sb As New StringBuilder(255)
         ' FindExecutable returns a value of 32 or less on failure; an empty string means no

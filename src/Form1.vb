@@ -313,7 +313,7 @@ Partial Friend Class Form1
             lngDiff =
                 DateDiff(DateInterval.Day, nowTime, ExpireDate) + 1
             '期限切れ、または期限が不正に先へ延ばされている場合
-            If lngDiff > 30 Or lngDiff <= 0 Then
+            If lngDiff > 31 Or lngDiff <= 0 Then
                 ExpireDate = DateTime.MinValue
                 RegisteredUser = False
                 'バージョン情報画面を表示し、ユーザー登録を促す

@@ -76,6 +76,52 @@ Module Module1
         Public RepFrom5, RepTo5 As String    '..
     End Structure
 
+    Public Sub ResetURL(n As Integer)
+        'Set the default values of a new page (same defaults as GetSettings)
+        With URL(n)
+            .Title = "" : .Adr = ""
+            .CheckTime = Now
+            .Interval = 1
+            .IntervalUnit = My.Resources.Unit_Hour
+            .Timeout = 60
+            .WaitTime = 1
+            .Priority = My.Resources.Priority_Speed
+            .Format = My.Resources.Format_HTML
+            .RegionTop = 0 : .RegionBottom = 100
+            .TopPhrase = "" : .BottomPhrase = ""
+            .MinimumRegion = False
+            .SkipEmpty = False
+            .Target = ""
+            .TargetOrder = 1
+            .NeglectBlank = False
+            .ChkUp = False : .ChkDown = False : .ChkHigher = False : .ChkLower = False : .ChkEqual = False
+            .ValHigher = "" : .ValLower = "" : .ValEqual = ""
+            .OnlyNew = False
+            .OptMail = "" : .optMailSubj = "" : .optMailBody = "" : .OptMsg = ""
+            .CustomSound = ""
+            .CustomVolume = 100
+            .LastChecked = ""
+            .EncodeType = ""
+            .AllowScript = False
+            .NoCache = True
+            .NoCheck = False
+            .ErrMsg = ""
+            .LastUpdated = ""
+            .DlStartTime = Nothing
+            .IDxLabel = "" : .Summary = ""
+            .NoSkipErr = False
+            .PauseCheck = False
+            .PauseTime1 = "0  0:00  0:00" : .PauseTime2 = "0  0:00  0:00" : .PauseTime3 = "0  0:00  0:00" : .PauseTime4 = "0  0:00  0:00"
+            .PauseTime5 = "0  0:00  0:00" : .PauseTime6 = "0  0:00  0:00" : .PauseTime7 = "0  0:00  0:00"
+            .ResetAfterPause = False
+            .Paused = False
+            .UserName = "" : .Password = ""
+            .DelCrLf = False : .DelTab = False : .DelTag = False : .DelBlank = False
+            .RepFrom1 = "" : .RepTo1 = "" : .RepFrom2 = "" : .RepTo2 = "" : .RepFrom3 = "" : .RepTo3 = ""
+            .RepFrom4 = "" : .RepTo4 = "" : .RepFrom5 = "" : .RepTo5 = ""
+        End With
+    End Sub
+
     '2020/7/29
     Public NURL As Integer                  'No of URL entries
     Public URLIndex As Integer

@@ -1,0 +1,3 @@
+Public Class SelectOneDialog
+
+End Class
