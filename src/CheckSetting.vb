@@ -205,6 +205,10 @@ Public Class CheckSetting
         Return ExtractRegion(t, udRegionTop.Value, udRegionBottom.Value, txtTopPhrase.Text, txtBottomPhrase.Text, rbMin.Checked)
     End Function
 
+    ''' <summary>
+    ''' DispSource stays open beside this dialog (its phrase and region buttons carry
+    ''' DialogResult.Cancel, which would close a modal one) and closes itself.
+    ''' </summary>
     Private Sub btnSource_Click(sender As Object, e As EventArgs) Handles btnSource.Click
         Dim t As String = GetPageText()
         If t = "" Then Exit Sub
@@ -212,8 +216,7 @@ Public Class CheckSetting
         ds.Owner = Me
         ds.Text = My.Resources.Source_All
         ds.RichTextBox1.Text = t
-        ds.ShowDialog(Me)
-        ds.Dispose()
+        ds.Show()
     End Sub
 
     Private Sub btnRegion_Click(sender As Object, e As EventArgs) Handles btnRegion.Click
@@ -230,8 +233,7 @@ Public Class CheckSetting
         ds.Owner = Me
         ds.Text = My.Resources.Source_Region
         ds.RichTextBox1.Text = t
-        ds.ShowDialog(Me)
-        ds.Dispose()
+        ds.Show()
     End Sub
 
     Private Sub btnExtract_Click(sender As Object, e As EventArgs) Handles btnExtract.Click

@@ -188,7 +188,7 @@ Module Module1
     Public Declare Function SetForegroundWindow Lib "user32" (ByVal hWnd As Long) As Long
     Private Declare Function UrlMkGetSessionOption Lib "urlmon" (ByVal dwOption As Integer, ByVal pBuffer As StringBuilder, ByVal dwBufferLength As Integer, ByRef pdwBufferLengthOut As Integer, ByVal dwReserved As Integer) As Integer
     Public Function GetUserAgent() As String
-        Dim szAgent As New StringBuilder
+        Dim szAgent As New StringBuilder(1024)
         Dim nLen As Integer
         ' The builder is filled with 1024 spaces so its Length gives the API a buffer size to
         ' write into.

@@ -18,8 +18,8 @@ mkdir -p "$APPDATA"
 export XDG_CONFIG_HOME="$APPDATA"
 export MONO_IOMAP=all
 export ALSA_CONFIG_PATH="$_wc_host/asound.conf"
-export PATH="$_wc_host/bin:$PATH"
-export BROWSER="$_wc_host/bin/browser"
+export PATH="$_wc_host/opener:$PATH"
+export BROWSER="$_wc_host/opener/browser"
 export WEBCHECKM_OPEN_LOG="${WEBCHECKM_OPEN_LOG:-$APPDATA/opened.log}"
 
 # Mono's registry: a folder per key (lower case), its values in values.xml.
