@@ -199,12 +199,6 @@ Public Class CheckSetting
         Return t.Replace(vbCrLf, vbLf).Replace(vbCr, vbLf)
     End Function
 
-    Private Function GetRegionText() As String
-        Dim t As String = GetPageText()
-        If t = "" Then Return ""
-        Return ExtractRegion(t, udRegionTop.Value, udRegionBottom.Value, txtTopPhrase.Text, txtBottomPhrase.Text, rbMin.Checked)
-    End Function
-
     ''' <summary>
     ''' DispSource stays open beside this dialog (its phrase and region buttons carry
     ''' DialogResult.Cancel, which would close a modal one) and closes itself.
@@ -224,7 +218,9 @@ Public Class CheckSetting
             MyMsgBox(My.Resources.No_Region_Defined, MsgBoxStyle.OkOnly, Text)
             Exit Sub
         End If
-        Dim t As String = GetRegionText()
+        Dim t As String = GetPageText()
+        If t = "" Then Exit Sub
+        t = ExtractRegion(t, udRegionTop.Value, udRegionBottom.Value, txtTopPhrase.Text, txtBottomPhrase.Text, rbMin.Checked)
         If t = "" Then
             MyMsgBox(My.Resources.No_Hit, MsgBoxStyle.OkOnly, Text)
             Exit Sub
@@ -237,8 +233,10 @@ Public Class CheckSetting
     End Sub
 
     Private Sub btnExtract_Click(sender As Object, e As EventArgs) Handles btnExtract.Click
-        Dim t As String = GetRegionText()
-        ' Target and post-processing as in the check (Form1 WebPageCheck).
+        Dim t As String = GetPageText()
+        If t = "" Then Exit Sub
+        ' Region, target and post-processing as in the check (Form1 WebPageCheck).
+        t = ExtractRegion(t, udRegionTop.Value, udRegionBottom.Value, txtTopPhrase.Text, txtBottomPhrase.Text, rbMin.Checked)
         If t <> "" And txtTarget.Text.Trim <> "" Then
             t = ExtractTarget(t, txtTarget.Text, udTargetOrder.Value)
             With URL(0)

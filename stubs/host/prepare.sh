@@ -17,6 +17,8 @@ mkdir -p "$APPDATA"
 # Mono's SpecialFolder.ApplicationData is $XDG_CONFIG_HOME; on Windows it is %APPDATA%.
 export XDG_CONFIG_HOME="$APPDATA"
 export MONO_IOMAP=all
+# No X input method here: Mono's XIM path crashes on the first key without one.
+export MONO_WINFORMS_XIM_STYLE=disabled
 export ALSA_CONFIG_PATH="$_wc_host/asound.conf"
 export PATH="$_wc_host/opener:$PATH"
 export BROWSER="$_wc_host/opener/browser"
