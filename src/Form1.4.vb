@@ -169,10 +169,10 @@ Partial Class Form1
                 btnDelete.Enabled = True
                 btnDelete.Text = My.Resources.Delete
                 ToolTip1.SetToolTip(btnDelete, My.Resources.Delete_Tip)
-                ' Selecting a single entry ends the undo option: the WebPage*.bk copies are
+                ' Selecting a single entry ends the undo option: the WebPage*.?bk copies are
                 ' removed and the Delete caption is restored.
                 If NUrlBk > 0 Then
-                    Dim pages() As String = IO.Directory.GetFiles(AppDataDir, "WebPage*.bk")
+                    Dim pages() As String = IO.Directory.GetFiles(AppDataDir, "WebPage*.?bk")
                     For Each p As String In pages
                         IO.File.Delete(p)
                     Next

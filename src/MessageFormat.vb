@@ -17,6 +17,7 @@ Public Class MessageFormat
         MailSbj = txtMailSubject.Text
         MsgFontSize = udFontSize.Value
         LinkOldPage = chkLinkOldPage.Checked
+        SettingChanged = True
         ' 終了する
         Me.Close()
         MyBase.Dispose()
