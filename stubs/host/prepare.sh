@@ -19,6 +19,8 @@ export XDG_CONFIG_HOME="$APPDATA"
 export MONO_IOMAP=all
 # No X input method here: Mono's XIM path crashes on the first key without one.
 export MONO_WINFORMS_XIM_STYLE=disabled
+# A Japanese Windows host: dates, weekday names and numbers in ja-JP.
+export LANG=ja_JP.UTF-8
 export FONTCONFIG_FILE="$_wc_host/fonts.conf"
 export ALSA_CONFIG_PATH="$_wc_host/asound.conf"
 export PATH="$_wc_host/opener:$PATH"
