@@ -2,21 +2,6 @@
 ' and read back by GetSettings; closing the window saves the settings and the window size.
 Public Class AlertSettingsTests
 
-    ' Runs a Form1 method; a Forms timer hands each dialog it shows to answer once.
-    Private Shared Sub Run(f As Form1, name As String, answer As Action(Of Form), ParamArray args() As Object)
-        Dim seen As New List(Of Form)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               Dim d = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible)
-                               If d Is Nothing OrElse seen.Contains(d) Then Exit Sub
-                               seen.Add(d)
-                               d.BeginInvoke(answer, d)
-                           End Sub
-        t.Start()
-        GetType(Form1).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, args)
-        t.Dispose()
-    End Sub
-
     ' A settings file's message lines (the program's defaults come from Form1_Load).
     Private Const Notify = "[Notify]" & vbCrLf & "MsgHeader=<%D>" & vbCrLf & "MsgBody=<%T>" & vbCrLf
 
@@ -32,7 +17,7 @@ Public Class AlertSettingsTests
         Dim before() As Boolean
         Using f As New Form1
             NURL = 0 : ReDim URL(1)
-            Run(f, "GetSettings", Nothing, ini)
+            Invoke(f, "GetSettings", ini)
             For Each c In Boxes(f) : c.Checked = Not c.Checked : Next
             before = Boxes(f).Select(Function(c) c.Checked).ToArray()
             f.txtMailTo.Text = "a@test.invalid;b@test.invalid"
@@ -43,13 +28,13 @@ Public Class AlertSettingsTests
             Run(f, "btnSoundFile_Click", Sub(d)
                                              DirectCast(d, Sound).udVolume.Value = 40
                                              DirectCast(d, Sound).btnOK.PerformClick()
-                                         End Sub, f, EventArgs.Empty)
+                                         End Sub)
             Run(f, "btnFormat_Click", Sub(d)
                                           DirectCast(d, MessageFormat).txtMailSubject.Text = "更新 <%T>"
                                           DirectCast(d, MessageFormat).udFontSize.Value = 12
                                           DirectCast(d, MessageFormat).btnSave.PerformClick()
-                                      End Sub, f, EventArgs.Empty)
-            Run(f, "SaveSettings", Nothing, ini)
+                                      End Sub)
+            Invoke(f, "SaveSettings", ini)
             ' Start with Windows is the Run value under HKCU, not a line of the settings file.
             Dim key = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
             f.chkWinStartup.Checked = True
@@ -59,7 +44,7 @@ Public Class AlertSettingsTests
         End Using
         DefaultVolume = 0 : MailSbj = "" : MsgFontSize = 0
         Using f As New Form1
-            Run(f, "GetSettings", Nothing, ini)
+            Invoke(f, "GetSettings", ini)
             Assert.Equal(before, Boxes(f).Select(Function(c) c.Checked))
             Assert.Equal({"a@test.invalid,b@test.invalid", "127.0.0.1", "user", "秘密", "465"},
                          {f.txtMailTo.Text, f.txtSmtpServer.Text, f.txtSmtpUserName.Text, f.txtSmtpPassword.Text, f.cmbServerPort.Text})
@@ -79,10 +64,10 @@ Public Class AlertSettingsTests
         File.WriteAllText(AlertHistoryFile, "{\rtf1\ansi stock 3\par}")
         File.WriteAllText(AppDataDir & "WebPage1.txt", "履歴")
         Using f As New Form1
-            Run(f, "btnShowAlertHistory_Click", Nothing, f, EventArgs.Empty)
+            Invoke(f, "btnShowAlertHistory_Click")
             Assert.Contains("stock 3", Global.WebCheckM.My.MyProject.Forms.DispAlertHistory.RichTextBox1.Text)
             Global.WebCheckM.My.MyProject.Forms.DispAlertHistory.Close()
-            Run(f, "btnClearAlertHistory_Click", Sub(d) DirectCast(d, MsgDialog).btnOK.PerformClick(), f, EventArgs.Empty)
+            Run(f, "btnClearAlertHistory_Click", Yes)
         End Using
         Assert.False(File.Exists(AlertHistoryFile))
         Assert.False(File.Exists(AppDataDir & "WebPage1.txt"))
@@ -97,13 +82,13 @@ Public Class AlertSettingsTests
         File.WriteAllText(IniFilePath, Notify & "[Mail]" & vbCrLf & "UseSSL=False" & vbCrLf)
         Using f As New Form1
             NURL = 0 : ReDim URL(1)
-            Run(f, "GetSettings", Nothing, "")
+            Invoke(f, "GetSettings", "")
             f.Width = 812 : f.Height = 655
             Run(f, "btnFormat_Click", Sub(d)
                                           DirectCast(d, MessageFormat).txtMailSubject.Text = "閉じる前 <%T>"
                                           DirectCast(d, MessageFormat).btnSave.PerformClick()
-                                      End Sub, f, EventArgs.Empty)
-            Run(f, "Form1_FormClosing", Sub(d) DirectCast(d, MsgDialog).btnOK.PerformClick(), f, New FormClosingEventArgs(CloseReason.UserClosing, False))
+                                      End Sub)
+            Run(f, "Form1_FormClosing", Yes, f, New FormClosingEventArgs(CloseReason.UserClosing, False))
         End Using
         Assert.Contains("MailSbj=閉じる前 <%T>", File.ReadAllText(IniFilePath))
         Assert.Equal({"812", "655"}, {ReadIniSetting(FormSizePath, "MainForm", "Width", ""), ReadIniSetting(FormSizePath, "MainForm", "Height", "")})

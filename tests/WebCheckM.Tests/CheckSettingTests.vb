@@ -1,49 +1,12 @@
 Public Class CheckSettingTests
 
-    ' Form1 listing pages A and B (each with a saved copy) as GetSettings leaves them.
-    Private Shared Function NewList() As Form1
-        AppDataDir = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName & "/"
-        OldPageDir = Directory.CreateDirectory(AppDataDir & "OldPage").FullName & "/"
-        Dim f As New Form1
-        CheckNow = False
-        NURL = 2
-        ReDim URL(NURL + 1)
-        For i = 1 To NURL
-            ResetURL(i)
-            URL(i).Title = ChrW(64 + i)
-            URL(i).Adr = "http://127.0.0.1/" & URL(i).Title
-            File.WriteAllText(AppDataDir & "WebPage" & i & ".html", URL(i).Title)
-        Next
-        Handler(f, "MakeCheckList").Invoke(f, Nothing)
-        Return f
-    End Function
-
-    Private Shared Function Handler(f As Form1, name As String) As Reflection.MethodInfo
-        Return GetType(Form1).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-    End Function
-
-    ' Runs Form1's button handler; a Forms timer hands each dialog it shows to answer once.
-    Private Shared Sub Run(f As Form1, name As String, answer As Action(Of Form))
-        Dim seen As New List(Of Form)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               Dim d = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible)
-                               If d Is Nothing OrElse seen.Contains(d) Then Exit Sub
-                               seen.Add(d)
-                               d.BeginInvoke(answer, d)
-                           End Sub
-        t.Start()
-        Handler(f, name).Invoke(f, {f, EventArgs.Empty})
-        t.Dispose()
-    End Sub
-
     Private Shared Function Adrs() As String()
         Return URL.Skip(1).Take(NURL).Select(Function(u) u.Adr.Substring(17)).ToArray()
     End Function
 
     <Fact>
     Public Sub AddInsertsPageAtSelectedRowAndRenumbers()
-        Dim f = NewList()
+        Dim f = NewList("A", "B")
         f.lstCheck.SelectedIndex = 1
         Run(f, "btnAdd_Click", Sub(d)
                                    Dim cs = DirectCast(d, CheckSetting)
@@ -62,7 +25,7 @@ Public Class CheckSettingTests
     <InlineData(True)>
     <InlineData(False)>
     Public Sub ChangedAddressAddsOrOverwrites(addNew As Boolean)
-        Dim f = NewList()
+        Dim f = NewList("A", "B")
         f.lstCheck.SelectedIndex = 0
         Run(f, "btnEdit_Click", Sub(d)
                                     If TypeOf d Is CheckSetting Then
@@ -87,7 +50,7 @@ Public Class CheckSettingTests
 
     <Fact>
     Public Sub EmptyAddressIsRefused()
-        Dim f = NewList()
+        Dim f = NewList("A", "B")
         Dim msg As String = Nothing
         Run(f, "btnAdd_Click", Sub(d)
                                    If TypeOf d Is MsgDialog Then

@@ -1,43 +1,26 @@
-Imports System.Reflection
-Imports System.Text
-
 ' Form1, the main window: the start (settings into the list, Form1 as the main form) and the
 ' character-level difference highlight of Form1.8.
 Public Class Form1Tests
 
-    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
-
     <Fact>
     Public Sub StartLoadsTheSettingsIntoTheList()
-        Dim dir = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "WebCheckM")
-        Directory.CreateDirectory(dir)
-        File.WriteAllText(Path.Combine(dir, "WebCheckM.ini"),
-            "[Check]" & vbCrLf & "NURL=2" & vbCrLf &
+        ' A fresh profile is a trial's first day. Were it taken for expired, the Version window
+        ' would wait here: it is closed, and the program then ends the run instead of hanging.
+        Using f = Start("[Check]" & vbCrLf & "NURL=2" & vbCrLf &
             "[URL_1]" & vbCrLf & "URLTitle=在庫ページ" & vbCrLf & "URLAdr=http://127.0.0.1:1/zaiko" & vbCrLf &
             "[URL_2]" & vbCrLf & "URLTitle=--- メモ ---" & vbCrLf & "URLAdr=" & vbCrLf &
             "[Notify]" & vbCrLf & "CheckVersionUp=False" & vbCrLf &
-            "[Mail]" & vbCrLf & "UseSSL=False" & vbCrLf, New UTF8Encoding(True))
-        ' A fresh profile is a trial's first day. Were it taken for expired, the Version window
-        ' would wait here: it is closed, and the program then ends the run instead of hanging.
-        Dim t As New Timer With {.Interval = 500}
-        AddHandler t.Tick, Sub() Application.OpenForms.OfType(Of Global.WebCheckM.Version)().FirstOrDefault()?.Close()
-        t.Start()
-        Dim f As New Form1
-        Try
-            f.Show()
-            t.Dispose()
+            "[Mail]" & vbCrLf & "UseSSL=False" & vbCrLf, Sub(d) If TypeOf d Is Global.WebCheckM.Version Then d.Close())
             Assert.Equal(2, f.lstCheck.Items.Count)
             Assert.EndsWith("在庫ページ", CStr(f.lstCheck.Items(0)))
             Assert.Equal("--- メモ ---", CStr(f.lstCheck.Items(1)))
-        Finally
-            f.Dispose()
-        End Try
+        End Using
     End Sub
 
     <Fact>
     Public Sub StartMakesForm1TheMainForm()
         Dim app As New Global.WebCheckM.My.MyApplication
-        GetType(Global.WebCheckM.My.MyApplication).GetMethod("OnCreateMainForm", Flags).Invoke(app, Nothing)
+        Invoke(app, "OnCreateMainForm")
         Dim main = GetType(Global.WebCheckM.My.MyApplication).GetProperty("MainForm", Flags).GetValue(app)
         Assert.Same(Global.WebCheckM.My.MyProject.Forms.Form1, main)
         Global.WebCheckM.My.MyProject.Forms.Form1.Dispose()
@@ -49,7 +32,7 @@ Public Class Form1Tests
     Public Sub EditGraphWalkMarksExactlyTheChangedCharacters()
         Dim oldStr = "在庫: あり (3個)", newStr = "在庫: なし (13個)"
         Using f As New Form1
-            Dim graph = CType(GetType(Form1).GetMethod("MakeEditGraph", Flags).Invoke(f, {oldStr, newStr}), Array)
+            Dim graph = CType(Invoke(f, "MakeEditGraph", oldStr, newStr), Array)
             Dim nodeType = graph.GetType().GetElementType()
             Dim yellow As New List(Of Integer), cyan As New List(Of Integer)
             Dim newIdx = graph.GetUpperBound(0), oldIdx = graph.GetUpperBound(1)

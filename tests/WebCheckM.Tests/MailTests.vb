@@ -38,9 +38,8 @@ Public Class MailTests
             "[Mail]" & vbCrLf & "MailTo=to@test.invalid" & vbCrLf & "MailFrom=from@test.invalid" & vbCrLf & "SmtpServer=127.0.0.1" & vbCrLf & "ServerPort=2526" & vbCrLf & "UseSSL=False" & vbCrLf, Text.Encoding.UTF8)
         Dim mail = Listen(2526)
         Using f As New Form1
-            Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-            GetType(Form1).GetMethod("GetSettings", flags).Invoke(f, {ini})
-            GetType(Form1).GetMethod("AlertTest", flags).Invoke(f, {1})
+            Invoke(f, "GetSettings", ini)
+            Invoke(f, "AlertTest", 1)
         End Using
         Assert.True(mail.Wait(20000))
         Assert.Contains("Subject: WeatherNews changed", mail.Result)

@@ -8,9 +8,8 @@ Public Class PopupMessageTests
             "[Notify]" & vbCrLf & "MsgHeader=<%D>" & vbCrLf & "MsgBody=<%T>" & vbCrLf & "ByPopup=True" & vbCrLf & "Chime=False" & vbCrLf & "ByMail=False" & vbCrLf & "[Mail]" & vbCrLf & "UseSSL=False" & vbCrLf)
         FormSizePath = Path.GetTempFileName()
         Using f As New Form1
-            Dim flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-            GetType(Form1).GetMethod("GetSettings", flags).Invoke(f, {ini})
-            GetType(Form1).GetMethod("AlertTest", flags).Invoke(f, {1})
+            Invoke(f, "GetSettings", ini)
+            Invoke(f, "AlertTest", 1)
         End Using
         Dim p = Global.WebCheckM.My.MyProject.Forms.PopupMessage
         Assert.True(p.Visible)

@@ -21,19 +21,9 @@ Public Class VersionTests
                                                 DirectCast(d, MsgDialog).btnOK.PerformClick()
                                             End If
                                         End Sub
-        Dim seen As New List(Of Form)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               Dim d = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Visible)
-                               If d Is Nothing OrElse seen.Contains(d) Then Exit Sub
-                               seen.Add(d)
-                               d.BeginInvoke(answer, d)
-                           End Sub
-        t.Start()
         Using f As New Form1
-            GetType(Form1).GetMethod("cmdVersion_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f, EventArgs.Empty})
+            Run(f, "cmdVersion_Click", answer)
         End Using
-        t.Dispose()
         Assert.Equal(Global.WebCheckM.My.Resources.Trial_Limit & "11", trial)
         Assert.Equal(Global.WebCheckM.My.Resources.Wrong_Key, msg)
         Assert.False(RegisteredUser)
