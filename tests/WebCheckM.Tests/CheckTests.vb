@@ -1,4 +1,4 @@
-' Check now (cmdCheckNow, speed priority) and periodic checking (cmdStart, Timer1), with the
+' Check now (cmdCheckNow, speed priority, changed page saved as MHT) and periodic checking (cmdStart, Timer1), with the
 ' program started on a profile whose pages are served on 127.0.0.1.
 Public Class CheckTests
     Implements IDisposable
@@ -34,11 +34,15 @@ Public Class CheckTests
         Pages("/zaiko") = "在庫: なし (13個)"
         Using f = Start("URLAdr=" & Adr & "zaiko" & vbCrLf & "ChkFormat=TEXT")
             File.WriteAllText(AppDataDir & "WebPage1.html", "<html><head><meta charset=""utf-8""></head><body>在庫: あり (3個)</body></html>")
+            File.WriteAllText(AppDataDir & "WebPage1.mht", "old")
+            SaveMht = True
             Invoke(f, "cmdCheckNow_Click")
             Assert.True(URL(1).LastUpdated <> "", Said)
             Assert.Contains("在庫: なし (13個)", Global.WebCheckM.My.MyProject.Forms.PopupMessage.RichTextBox1.Text)
             Assert.Contains("変化あり", File.ReadAllText(LogFilePath))
             Assert.Contains("zaiko", File.ReadAllText(AlertHistoryFile))
+            Assert.Contains("multipart/related", File.ReadAllText(AppDataDir & "WebPage1.mht"))
+            Assert.Equal("old", File.ReadAllText(OldPageDir & "WebPage1.mht"))
             Global.WebCheckM.My.MyProject.Forms.PopupMessage.Close()
         End Using
     End Sub
