@@ -449,7 +449,7 @@ Partial Class CheckSetting
         Me.txtTopPhrase.Name = "txtTopPhrase"
         Me.txtTopPhrase.Size = New System.Drawing.Size(220, 23)
         Me.txtTopPhrase.TabIndex = 7
-        Me.ToolTip1.SetToolTip(Me.txtTopPhrase, "範囲の始まりの語句（改行は" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "）")
+        Me.ToolTip1.SetToolTip(Me.txtTopPhrase, "範囲の始まりの語句（改行は \n）")
         '
         'lblBottomPhrase
         '
@@ -466,7 +466,7 @@ Partial Class CheckSetting
         Me.txtBottomPhrase.Name = "txtBottomPhrase"
         Me.txtBottomPhrase.Size = New System.Drawing.Size(222, 23)
         Me.txtBottomPhrase.TabIndex = 9
-        Me.ToolTip1.SetToolTip(Me.txtBottomPhrase, "範囲の終わりの語句（改行は" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "）")
+        Me.ToolTip1.SetToolTip(Me.txtBottomPhrase, "範囲の終わりの語句（改行は \n）")
         '
         'rbMin
         '

@@ -4,14 +4,12 @@
 ' scripts WebCheckM runs (document.documentElement.outerHTML, document.body.innerText) from the
 ' page it loaded, keeps the title and the back/forward history, and shows the page's text.
 Imports System.ComponentModel
-Imports System.Drawing
 Imports System.IO
 Imports System.Net
 Imports System.Net.Http
 Imports System.Net.Http.Headers
 Imports System.Text
 Imports System.Text.RegularExpressions
-Imports System.Windows.Forms
 
 Namespace Microsoft.Web.WebView2.WinForms
 
