@@ -1033,6 +1033,7 @@ Skip:
                     If UpdHist = "" Then
                         .btnUpdHist.Visible = False
                     Else
+                        .btnUpdHist.Visible = True
                         ' The accumulated history overwrites this file on every alert.
                         p = AppDataDir & "更新履歴.txt"
                         File.WriteAllText(p, UpdHist, Encoding.UTF8)

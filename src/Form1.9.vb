@@ -314,7 +314,7 @@ Partial Friend Class Form1
         End Try
         If SettingChanged Then SaveSettings("")
 
-        If CheckLog Then LogText &= "** Started at " & Now.ToString("yyyy/MM/dd HH:mm:ss") & vbCrLf & vbCrLf
+        If CheckLog Then WriteLog("** Started at " & Now.ToString("yyyy/MM/dd HH:mm:ss") & vbCrLf & vbCrLf)
         SettingChanged = True
         CheckNow = False
         StartCheck()
@@ -564,6 +564,7 @@ Partial Friend Class Form1
                     If MyMsgBox(My.Resources.Replace_Settings, MsgBoxStyle.OkCancel, AppName) = MsgBoxResult.Cancel Then Exit Sub
                 End If
                 GetSettings(OpenFileDialog1.FileName)
+                lstCheck_SelectedIndexChanged(eventSender, eventArgs)
                 BackupPath = OpenFileDialog1.FileName
                 For i = 1 To nU
                     If i > NURL Or adr(i) <> URL(i).Adr Then DeleteHtmlFile(i)

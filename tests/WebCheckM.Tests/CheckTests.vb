@@ -48,7 +48,8 @@ Public Class CheckTests
     End Sub
 
     ' A pass from Timer1 fetches the due page only: not the page due in an hour, nor the due
-    ' page inside its every-day pause period.
+    ' page inside its every-day pause period. The start is logged, and the changed page's alert, with
+    ' history, shows 履歴 again in the pop-up still open.
     <Fact>
     Public Sub PeriodicPassChecksTheDuePageOnly()
         Pages("/due") = "1"
@@ -56,6 +57,9 @@ Public Class CheckTests
         Using f = Start("URLAdr=" & Adr & "due" & vbCrLf & past,
                         "URLAdr=" & Adr & "later" & vbCrLf & "CheckTime=" & Now.AddHours(1).ToString("yyyy/MM/dd HH:mm:ss"),
                         "URLAdr=" & Adr & "paused" & vbCrLf & past & "PauseTime=8  0:00 24:00")
+            File.WriteAllText(AppDataDir & "WebPage1.html", "0") ' the due page changed: an alert with history
+            Dim p = Global.WebCheckM.My.MyProject.Forms.PopupMessage
+            p.Show() : p.btnUpdHist.Visible = False ' as an earlier alert without history left it
             Invoke(f, "cmdStart_Click")
             Assert.False(f.Visible)
             Dim sw = Stopwatch.StartNew()
@@ -67,6 +71,9 @@ Public Class CheckTests
             Assert.Equal({"/due"}, Hits.ToArray())
             Assert.True(URL(1).CheckTime > Now, Said)
             Assert.True(URL(3).Paused)
+            Assert.Contains("** Started at", File.ReadAllText(LogFilePath))
+            Assert.True(p.btnUpdHist.Visible)
+            p.Close()
         End Using
     End Sub
 
