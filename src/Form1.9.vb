@@ -256,7 +256,7 @@ Partial Friend Class Form1
         Timer1.Enabled = False
         PopupMessage.Close()
         If SettingChanged Then SaveSettings("")
-        If CheckLog Then LogText &= "** CheckNow started at " & Now.ToString("yyyy/MM/dd HH:mm:ss") & vbCrLf & vbCrLf
+        If CheckLog Then WriteLog("** CheckNow started at " & Now.ToString("yyyy/MM/dd HH:mm:ss") & vbCrLf & vbCrLf)
         ' Both arrays are sized NURL + 1 so 1-based page indexes fit. Any earlier page texts and
         ' threads are discarded.
         ReDim Wp(NURL)
@@ -275,7 +275,7 @@ Partial Friend Class Form1
             ' The stop branch of cmdExit_Click disables cmdExit, so a disabled button here means
             ' the user stopped the check.
             Dim cLgw As String = If(cmdExit.Enabled, "ended", "stopped")
-            LogText &= "** CheckNow " & cLgw & " at " & Now.ToString("yyyy/MM/dd HH:mm:ss") & vbCrLf & vbCrLf & vbCrLf
+            WriteLog("** CheckNow " & cLgw & " at " & Now.ToString("yyyy/MM/dd HH:mm:ss") & vbCrLf & vbCrLf & vbCrLf)
         End If
 
         cmdCheckNow.Enabled = True : cmdStart.Enabled = True : cmdVersion.Enabled = True

@@ -39,7 +39,7 @@ Public Class CheckTests
             Invoke(f, "cmdCheckNow_Click")
             Assert.True(URL(1).LastUpdated <> "", Said)
             Assert.Contains("在庫: なし (13個)", Global.WebCheckM.My.MyProject.Forms.PopupMessage.RichTextBox1.Text)
-            Assert.Contains("変化あり", File.ReadAllText(LogFilePath))
+            Assert.Matches("(?s)^\*\* CheckNow ended at .*変化あり.*\*\* CheckNow started at ", File.ReadAllText(LogFilePath)) ' newest first
             Assert.Contains("zaiko", File.ReadAllText(AlertHistoryFile))
             Assert.Contains("multipart/related", File.ReadAllText(AppDataDir & "WebPage1.mht"))
             Assert.Equal("old", File.ReadAllText(OldPageDir & "WebPage1.mht"))
