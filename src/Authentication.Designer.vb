@@ -94,6 +94,7 @@ Partial Class Authentication
         Me.txtPassword.Font = New System.Drawing.Font("Meiryo UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.txtPassword.Location = New System.Drawing.Point(95, 87)
         Me.txtPassword.Name = "txtPassword"
+        Me.txtPassword.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
         Me.txtPassword.Size = New System.Drawing.Size(153, 23)
         Me.txtPassword.TabIndex = 2
         '

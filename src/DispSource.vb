@@ -185,6 +185,11 @@ Public Class DispSource
 
         End If
         If RichTextBox1.TextLength = 0 Then Cpos = -1
+        ' The label below shows a single position or "not found", which btnRegion_Click cannot
+        ' read as a region.
+        With btnRegion
+            .Visible = False
+        End With
         If Cpos = -1 Then
             lblPosition.Text = My.Resources.Search_NotFound
             lblPosition.Visible = True

@@ -116,7 +116,7 @@ Partial Friend Class Form1
             ' 20000 ms, i.e. 20 seconds.
             mail.Timeout = 20000
             If mCharSet = "" Then
-                If System.Globalization.CultureInfo.CurrentCulture.CultureTypes = System.Globalization.CultureInfo.CreateSpecificCulture("ja-JP").CultureTypes Then
+                If System.Globalization.CultureInfo.CurrentCulture.Name = System.Globalization.CultureInfo.CreateSpecificCulture("ja-JP").Name Then
                     mCharSet = "ISO-2022-JP"
                 Else
                     mCharSet = "UTF-8"
@@ -169,7 +169,7 @@ Partial Friend Class Form1
         Dim msg As New CDO.Message
 
         If mCharSet = "" Then
-            If System.Globalization.CultureInfo.CurrentCulture.CultureTypes = System.Globalization.CultureInfo.CreateSpecificCulture("ja-JP").CultureTypes Then
+            If System.Globalization.CultureInfo.CurrentCulture.Name = System.Globalization.CultureInfo.CreateSpecificCulture("ja-JP").Name Then
                 mCharSet = "iso-2022-jp"
             Else
                 mCharSet = "utf-8"
@@ -222,17 +222,17 @@ Partial Friend Class Form1
 
         Dim res As String = "", tm As String = ""
         If cset = "" Then
-            If System.Globalization.CultureInfo.CurrentCulture.CultureTypes = System.Globalization.CultureInfo.CreateSpecificCulture("ja-JP").CultureTypes Then
+            If System.Globalization.CultureInfo.CurrentCulture.Name = System.Globalization.CultureInfo.CreateSpecificCulture("ja-JP").Name Then
                 cset = "ISO-2022-JP"
             Else
                 cset = "UTF-8"
             End If
         End If
+        Dim client As System.Net.Sockets.TcpClient = Nothing
         Try
             ' Declared As Object and late-bound so the same Write, Flush and Read calls work on
             ' the NetworkStream and on the SslStream that replaces it.
             Dim stm As Object
-            Dim client As System.Net.Sockets.TcpClient = Nothing
             Dim hostname As String = System.Net.Dns.GetHostName
             tm = "SMTP server"
             client = New System.Net.Sockets.TcpClient
@@ -242,7 +242,7 @@ Partial Friend Class Form1
             stm = client.GetStream()
 
             ' On port 587 the greeting, EHLO and STARTTLS are exchanged in plain text before the
-            ' stream is wrapped below. EHLO is not repeated afterwards.
+            ' stream is wrapped below. EHLO is repeated inside the encrypted stream.
             If port = 587 Then
 
                 tm = "Get Response"
@@ -259,7 +259,7 @@ Partial Friend Class Form1
 
                 tm = "Send STARTTLS"
                 ' The STARTTLS reply goes into its own variable so res keeps the EHLO reply, whose
-                ' capability list later decides between PLAIN and LOGIN.
+                ' capability list later decides between PLAIN and LOGIN unless EHLO is repeated.
                 Dim cmt As String = StreamWriteAndRead(stm, "STARTTLS" & vbCrLf, cset)
                 If Not cmt.StartsWith("2") Then
                     Return cmt & " [TLS]"
@@ -275,6 +275,15 @@ Partial Friend Class Form1
                     AddressOf customCertValidation)
                 stm.AuthenticateAsClient(serv)
                 System.Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
+
+                ' After STARTTLS the server has forgotten the first EHLO, so it is sent again.
+                If port = 587 Then
+                    tm = "EHLO"
+                    res = StreamWriteAndRead(stm, "EHLO " & hostname & vbCrLf, cset)
+                    If Not res.StartsWith("2") Then
+                        Return res & " [EHLO]"
+                    End If
+                End If
             End If
 
             ' On other ports the greeting and EHLO are read only after the optional SSL wrap, so
@@ -352,13 +361,14 @@ Partial Friend Class Form1
             Dim i As Integer, madr As String, ato As String()
 
             tm = "Send Mail Address & Body"
-            ' The list is trimmed as a whole and then per entry. madr joins the entries with ", "
-            ' for the To header.
+            ' The list is trimmed as a whole and then per entry; empty entries are skipped. madr
+            ' joins the entries with ", " for the To header.
             If toadr <> "" Then toadr = toadr.Trim()
             ato = toadr.Split(","c)
             madr = ""
             For i = 0 To ato.Length - 1
                 If ato(i) <> "" Then ato(i) = ato(i).Trim()
+                If ato(i) = "" Then Continue For
                 If madr <> "" Then madr &= ", "
                 madr &= ato(i)
             Next
@@ -367,6 +377,7 @@ Partial Friend Class Form1
             ' goes out once per address, and every copy carries the full To header in madr.
             For i = 0 To ato.Length - 1
                 Dim toa As String = ato(i)
+                If toa = "" Then Continue For
                 If frmadr <> "" Then frmadr = frmadr.Trim()
                 Dim teadr As String = New System.Net.Mail.MailAddress(frmadr).Address
 
@@ -395,12 +406,13 @@ Partial Friend Class Form1
                 bb &= "Subject: " & Enc_Base64_2(subj, cset) & vbCrLf
                 bb &= "MIME-Version: 1.0" & vbCrLf
                 bb &= "Content-Type: text/plain; charset=""" & cset & """" & vbCrLf
-                bb &= "Content-Transfer-Encoding: 7bit" & vbCrLf & vbCrLf
+                ' ISO-2022-JP is 7-bit text; other character sets such as UTF-8 carry 8-bit bytes.
+                bb &= "Content-Transfer-Encoding: " & If(cset.ToUpper = "ISO-2022-JP", "7bit", "8bit") & vbCrLf & vbCrLf
                 bb &= body & vbCrLf
-                ' Dot-stuffing: a line holding only "." becomes "..", e.g. "a" CRLF "." CRLF "b"
-                ' turns into "a" CRLF ".." CRLF "b". It must run before the terminator is
-                ' appended, or the terminator would be doubled too.
-                bb = bb.Replace(vbCrLf & "." & vbCrLf, vbCrLf & ".." & vbCrLf)
+                ' Dot-stuffing: every line starting with "." gets one more, e.g. "a" CRLF ".b"
+                ' turns into "a" CRLF "..b". It must run before the terminator is appended, or
+                ' the terminator would be doubled too.
+                bb = bb.Replace(vbCrLf & ".", vbCrLf & "..")
                 bb &= vbCrLf & "." & vbCrLf
 
                 res = StreamWriteAndRead(stm, bb, cset)
@@ -418,6 +430,9 @@ Partial Friend Class Form1
 
         Catch ex As Exception
             Return ex.Message & " - TCP [" & tm & "]"
+        Finally
+            ' Closing the client closes its stream too.
+            If client IsNot Nothing Then client.Close()
         End Try
         Return ""
     End Function

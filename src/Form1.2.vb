@@ -225,13 +225,19 @@ Partial Friend Class Form1
         Using sw As New StreamWriter(inif, False, System.Text.Encoding.UTF8)
             Try
                 sw.Write(MyText)
+                ' Flushed here, so a full disk fails inside this Try and not at End Using.
+                sw.Flush()
                 ' SettingChanged is cleared only after writing the main file. Saving to another
                 ' path leaves it set.
                 If inif = IniFilePath Then SettingChanged = False
             Catch ex As Exception
                 If inif = IniFilePath Then
                     ' On a failed write to the main file, the newest backup is copied back over
-                    ' it.
+                    ' it, once the writer has let go of the file.
+                    Try
+                        sw.Close()
+                    Catch
+                    End Try
                     If My.Computer.FileSystem.FileExists(inif + ".prv") Then My.Computer.FileSystem.CopyFile(inif + ".prv", inif, True)
                 End If
                 ' The cursor is reset before the message box so the dialog does not show a wait

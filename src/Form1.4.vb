@@ -227,8 +227,9 @@ Partial Class Form1
             If URL(n).Adr <> "" Then
                 ContextMenuStrip2.Items.Clear()
                 ' Menu positions map to the Case numbers in ContextMenuStrip2_ItemClicked: 1 edit,
-                ' 2 delete, 3 on/off, 4 open, 5 alert test, 6 old page, 7 history. Reordering
-                ' these lines changes which action runs.
+                ' 2 delete, 3 on/off, 4 open, 5 alert test, 6 old page, 7 history (found by its
+                ' text, as the old page may be missing). Reordering these lines changes which
+                ' action runs.
                 ContextMenuStrip2.Items.Add(btnEdit.Text)
                 ContextMenuStrip2.Items.Add(btnDelete.Text)
                 ContextMenuStrip2.Items.Add(btnOnOff.Text)
@@ -282,11 +283,13 @@ Partial Class Form1
             If FindStr <> "" Then
                 If s.IndexOf(FindStr, StringComparison.CurrentCultureIgnoreCase) > -1 Then
                     fnt = New Font(e.Font, FontStyle.Bold)
+                    BrushFg.Dispose()
                     BrushFg = New SolidBrush(Color.Orange)
                 End If
             End If
             e.Graphics.DrawString(s, fnt, BrushFg, e.Bounds.X, e.Bounds.Y)
             BrushFg.Dispose()
+            If fnt IsNot e.Font Then fnt.Dispose()
         End If
         e.DrawFocusRectangle()
     End Sub
@@ -311,6 +314,7 @@ Partial Class Form1
             item = cms.Items(n)
             If item.Selected Then
                 stlct = n + 1
+                If item.Text = "更新履歴の表示" Then stlct = 7
                 Exit For
             End If
         Next
@@ -505,7 +509,7 @@ Partial Class Form1
                     If p > 0 Then
                         s = s.Substring(0, p)
                     Else
-                        s = URL(i).Title
+                        s = URL(URLIndex).Title
                     End If
                     lstCheck.Items(URLIndex - 1) = s
                     SettingChanged = True

@@ -232,6 +232,7 @@ Partial Friend Class Form1
 				reg.DeleteValue(ProductName, False)
 			End If
 		End With
+		reg.Close()
 		SettingChanged = True
 
 	End Sub
@@ -540,6 +541,7 @@ Partial Friend Class Form1
 			sf.Alignment = StringAlignment.Center
 			sf.LineAlignment = StringAlignment.Center
 			e.Graphics.DrawString(s, f, backB, e.Bounds, sf)
+			b.Dispose() : f.Dispose() : backB.Dispose() : sf.Dispose()
 		End With
 	End Sub
 

@@ -57,7 +57,7 @@ Partial Friend Class Form1
         ' still the tab being left.
         If CheckNow Then
             e.Cancel = True
-        ElseIf TabControl1.SelectedIndex <> 1 Then
+        ElseIf TabControl1.SelectedIndex = 1 Then
             '音声再生停止
             Try
                 My.Computer.Audio.Stop()

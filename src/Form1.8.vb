@@ -1157,8 +1157,8 @@ Skip:
                                                 ' When the old line is longer, its tail beyond the
                                                 ' new line's length is coloured cyan as a whole.
                                                 If OldLineEnd - OldLineStart > NewLineEnd - NewLineStart Then
-                                                    CharPos = OldLineStart + NewLineEnd - NewLineStart + 1
-                                                    .Select(CharPos, OldLineEnd - CharPos + 1)
+                                                    CharPos = OldLineStart + NewLineEnd - NewLineStart
+                                                    .Select(CharPos, OldLineEnd - CharPos)
                                                     .SelectionBackColor = Color.Cyan      '追加行は全て青色
                                                 End If
 
@@ -1185,7 +1185,7 @@ Skip:
                                         If StartPos > 0 Then
                                             dummy = LinkOld.Substring(0, StartPos)
                                             LinkOld = LinkOld.Substring(StartPos + 1)
-                                            htmPath = OldPageDir & "WebPage" & dummy & ".pdf"
+                                            htmPath = OldPageDir & "WebPage" & dummy & ".mht"
 
                                             If Not SaveMht Or Not My.Computer.FileSystem.FileExists(htmPath) _
                                                   Or URL(Integer.Parse(dummy)).Format = My.Resources.Format_ScreenText Then
@@ -1244,7 +1244,10 @@ Skip:
                             If WaitSoundComplete Then
                                 ' The popup's stop button stays visible while a sound plays, so
                                 ' this waits for the previous sound to finish or be stopped.
+                                ' Messages are pumped so the end of the sound or a click can
+                                ' hide the button.
                                 Do While PopupMessage.btnStopSound.Visible
+                                    Application.DoEvents()
                                     Thread.Sleep(100)
                                 Loop
                             End If
@@ -1304,7 +1307,7 @@ Skip:
                 'Open Web page if specified
 
                 If OpenWebPage And DefaultWebBrowser <> "" Then
-                    Dim Adrs = OpenWP.Split(ControlChars.Cr)
+                    Dim Adrs = OpenWP.Split({vbCrLf}, StringSplitOptions.None)
                     DiffPos = Adrs.Length - 1
                     ' Addresses are opened from last to first. Each browser launch waits up to 30
                     ' seconds for idle before the next one.

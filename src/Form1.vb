@@ -89,6 +89,7 @@ Partial Friend Class Form1
         Else
             WvVersion = clientsKey.GetValue("pv").ToString()
         End If
+        clientsKey.Close()
         clientsKey = Nothing
 
         ' UserAgent の取得
@@ -375,6 +376,7 @@ Partial Friend Class Form1
         Else
             chkWinStartup.Checked = False
         End If
+        key2.Close()
 
         'ログファイルが大きすぎる場合に警告を表示する
         If CheckLog = True Then
@@ -511,6 +513,10 @@ Partial Friend Class Form1
             performanceCounter =
                 New PerformanceCounter(categoryName, counterName, instanceName, computerName)
 
+            ' A counter's first reading is always 0, so one is taken and dropped a sampling interval
+            ' before the loop.
+            performanceCounter.NextValue()
+            Thread.Sleep(3000)
             Dim cnt As Integer = 0
             For i As Integer = 0 To 99
                 'CPU利用率が80%未満なら

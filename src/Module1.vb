@@ -237,7 +237,7 @@ Module Module1
         p = wp.IndexOf("charset", StringComparison.CurrentCultureIgnoreCase)
         If p > 0 Then
             p = wp.IndexOf("=", p + 7)
-            p1 = wp.IndexOf(">", p + 7)
+            p1 = wp.IndexOf(">", p + 1)
 
             If p > 0 And p1 > p Then
                 fld = wp.Substring(p + 1, p1 - p - 1).Trim
@@ -678,7 +678,7 @@ Module Module1
 
             If vercheck <> "" Then
 
-                If Single.Parse(Replace(vercheck, ".", "", , 2)) > Single.Parse(Replace(fvi.FileVersion, ".", "", , 2)) Then
+                If New System.Version(vercheck) > New System.Version(fvi.FileVersion) Then
 
                     bc = "" : p = t.IndexOf("<strong>- 追加説明")
                     If p > 0 Then
@@ -906,9 +906,9 @@ Module Module1
         Using ws As New WebSearch
             ws.Visible = False
 
-            ' Being an Async Sub, this returns at its first Await without waiting for WebView2
-            ' initialization to finish.
-            SetUserDataFoldtoCacheFolder(ws)
+            ' This returns at its first Await; Source is set only once it has finished, or the
+            ' control would be set up with the default environment first.
+            Dim envReady As Task = SetUserDataFoldtoCacheFolder(ws)
 
             Dim sw As New Stopwatch
             sw.Start()
@@ -928,6 +928,9 @@ Module Module1
                 ' The WebView2 events fill WV2wp and set WV2NavCompleted. The loop calls DoEvents
                 ' every 200 ms so those events can run on this thread. It ends on cancel, on
                 ' completion or after timeout seconds.
+                Do Until envReady.IsCompleted
+                    Application.DoEvents()
+                Loop
                 ws.WebView21.Source = New Uri(addr)
                 ' The body runs at least once. A timeout of zero or less still waits 200 ms and
                 ' then reports a timeout, unless navigation completed in that time.
@@ -1122,6 +1125,7 @@ Module Module1
         Try
             Dim rsp As HttpResponseMessage = Await htc.GetAsync(addr, Cts.Token).ConfigureAwait(False) '2020/5/26 .ConfigureAwait(False)
             bin = Await rsp.Content.ReadAsByteArrayAsync().ConfigureAwait(False)    '2020/5/26
+            rsp.Dispose()
 
             ' The bytes may be decoded twice. The first pass uses the caller's encoding (UTF-8 if
             ' none). If the page's own charset names a different one, the same bytes are decoded
@@ -1161,6 +1165,9 @@ Module Module1
 
             wp = wp & ChrW(13) & ChrW(10) & "ページ取得の方法を「内容」優先に変更してみて下さい。"
 
+        Finally
+            ' Disposing the client disposes its handler too.
+            htc.Dispose()
         End Try
 
         Return wp
@@ -1170,11 +1177,11 @@ Module Module1
     ''' <summary>
     ''' All calls share one webview2cache folder under the temp path as WebView2 user data.
     ''' </summary>
-    Public Async Sub SetUserDataFoldtoCacheFolder(ws As WebSearch)
+    Public Async Function SetUserDataFoldtoCacheFolder(ws As WebSearch) As Task
         'Use a cache folder in the temp folder for WebView2
         Dim cacheFolder As String = Path.Combine(Path.GetTempPath(), "webview2cache")
         Dim env As CoreWebView2Environment = Await CoreWebView2Environment.CreateAsync("", cacheFolder, Nothing)
         Await ws.WebView21.EnsureCoreWebView2Async(env)
-    End Sub
+    End Function
 
 End Module

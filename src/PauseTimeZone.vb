@@ -120,27 +120,28 @@ Public Class PauseTimeZone
 
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
         Dim timeFrom, timeTo As String
+        ' The slots are checked on a copy, so a refused slot leaves URL(0) as it was.
+        Dim Edit As URLInfo = URL(0)
 
         ' PauseCheck ends True only if at least one slot has a weekday chosen and passes the time
         ' check.
-        URL(0).PauseCheck = False
+        Edit.PauseCheck = False
         timeFrom = cmbFromHour1.Text & ":" & cmbFromMin1.Text
         timeTo = cmbToHour1.Text & ":" & cmbToMin1.Text
         ' Index 0 is the blank entry, so an empty weekday skips validation and leaves the slot
         ' inactive.
         If cmbDay1.SelectedIndex > 0 Then
             ' A slot is accepted only when TimeCompare returns -1 or less. Otherwise the slot
-            ' number and its range are shown and the dialog stays open. Any URL(0) fields already
-            ' assigned above keep their new values.
+            ' number and its range are shown and the dialog stays open.
             If TimeCompare(timeFrom, timeTo) > -1 Then
                 MyMsgBox(My.Resources.TimeZone_Error & vbCrLf & "(1) " & timeFrom & "-" & timeTo, MsgBoxStyle.OkOnly, "")
                 Return
-            Else : URL(0).PauseCheck = True
+            Else : Edit.PauseCheck = True
             End If
         End If
         ' Slots with no weekday are still written with their times, so all seven strings keep the
         ' layout the Load handler parses.
-        URL(0).PauseTime1 = cmbDay1.SelectedIndex.ToString & " " & timeFrom & " " & timeTo
+        Edit.PauseTime1 = cmbDay1.SelectedIndex.ToString & " " & timeFrom & " " & timeTo
 
         timeFrom = cmbFromHour2.Text & ":" & cmbFromMin2.Text
         timeTo = cmbToHour2.Text & ":" & cmbToMin2.Text
@@ -148,10 +149,10 @@ Public Class PauseTimeZone
             If TimeCompare(timeFrom, timeTo) > -1 Then
                 MyMsgBox(My.Resources.TimeZone_Error & vbCrLf & "(2) " & timeFrom & "-" & timeTo, MsgBoxStyle.OkOnly, "")
                 Return
-            Else : URL(0).PauseCheck = True
+            Else : Edit.PauseCheck = True
             End If
         End If
-        URL(0).PauseTime2 = cmbDay2.SelectedIndex.ToString & " " & timeFrom & " " & timeTo
+        Edit.PauseTime2 = cmbDay2.SelectedIndex.ToString & " " & timeFrom & " " & timeTo
 
         timeFrom = cmbFromHour3.Text & ":" & cmbFromMin3.Text
         timeTo = cmbToHour3.Text & ":" & cmbToMin3.Text
@@ -159,10 +160,10 @@ Public Class PauseTimeZone
             If TimeCompare(timeFrom, timeTo) > -1 Then
                 MyMsgBox(My.Resources.TimeZone_Error & vbCrLf & "(3) " & timeFrom & "-" & timeTo, MsgBoxStyle.OkOnly, "")
                 Return
-            Else : URL(0).PauseCheck = True
+            Else : Edit.PauseCheck = True
             End If
         End If
-        URL(0).PauseTime3 = cmbDay3.SelectedIndex.ToString & " " & timeFrom & " " & timeTo
+        Edit.PauseTime3 = cmbDay3.SelectedIndex.ToString & " " & timeFrom & " " & timeTo
 
         timeFrom = cmbFromHour4.Text & ":" & cmbFromMin4.Text
         timeTo = cmbToHour4.Text & ":" & cmbToMin4.Text
@@ -170,10 +171,10 @@ Public Class PauseTimeZone
             If TimeCompare(timeFrom, timeTo) > -1 Then
                 MyMsgBox(My.Resources.TimeZone_Error & vbCrLf & "(4) " & timeFrom & "-" & timeTo, MsgBoxStyle.OkOnly, "")
                 Return
-            Else : URL(0).PauseCheck = True
+            Else : Edit.PauseCheck = True
             End If
         End If
-        URL(0).PauseTime4 = cmbDay4.SelectedIndex.ToString & " " & timeFrom & " " & timeTo
+        Edit.PauseTime4 = cmbDay4.SelectedIndex.ToString & " " & timeFrom & " " & timeTo
 
         timeFrom = cmbFromHour5.Text & ":" & cmbFromMin5.Text
         timeTo = cmbToHour5.Text & ":" & cmbToMin5.Text
@@ -181,10 +182,10 @@ Public Class PauseTimeZone
             If TimeCompare(timeFrom, timeTo) > -1 Then
                 MyMsgBox(My.Resources.TimeZone_Error & vbCrLf & "(5) " & timeFrom & "-" & timeTo, MsgBoxStyle.OkOnly, "")
                 Return
-            Else : URL(0).PauseCheck = True
+            Else : Edit.PauseCheck = True
             End If
         End If
-        URL(0).PauseTime5 = cmbDay5.SelectedIndex.ToString & " " & timeFrom & " " & timeTo
+        Edit.PauseTime5 = cmbDay5.SelectedIndex.ToString & " " & timeFrom & " " & timeTo
 
         timeFrom = cmbFromHour6.Text & ":" & cmbFromMin6.Text
         timeTo = cmbToHour6.Text & ":" & cmbToMin6.Text
@@ -192,10 +193,10 @@ Public Class PauseTimeZone
             If TimeCompare(timeFrom, timeTo) > -1 Then
                 MyMsgBox(My.Resources.TimeZone_Error & vbCrLf & "(6) " & timeFrom & "-" & timeTo, MsgBoxStyle.OkOnly, "")
                 Return
-            Else : URL(0).PauseCheck = True
+            Else : Edit.PauseCheck = True
             End If
         End If
-        URL(0).PauseTime6 = cmbDay6.SelectedIndex.ToString & " " & timeFrom & " " & timeTo
+        Edit.PauseTime6 = cmbDay6.SelectedIndex.ToString & " " & timeFrom & " " & timeTo
 
         timeFrom = cmbFromHour7.Text & ":" & cmbFromMin7.Text
         timeTo = cmbToHour7.Text & ":" & cmbToMin7.Text
@@ -203,13 +204,14 @@ Public Class PauseTimeZone
             If TimeCompare(timeFrom, timeTo) > -1 Then
                 MyMsgBox(My.Resources.TimeZone_Error & vbCrLf & "(7) " & timeFrom & "-" & timeTo, MsgBoxStyle.OkOnly, "")
                 Return
-            Else : URL(0).PauseCheck = True
+            Else : Edit.PauseCheck = True
             End If
         End If
-        URL(0).PauseTime7 = cmbDay7.SelectedIndex.ToString & " " & timeFrom & " " & timeTo
+        Edit.PauseTime7 = cmbDay7.SelectedIndex.ToString & " " & timeFrom & " " & timeTo
 
         ' This is written only after all seven slots have passed validation.
-        URL(0).ResetAfterPause = chkResetAfterPause.Checked
+        Edit.ResetAfterPause = chkResetAfterPause.Checked
+        URL(0) = Edit
         Me.Close()
         Me.Dispose()
     End Sub

@@ -16,9 +16,11 @@ Public Class Sound
 
     Private Sub Sound_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         Try
-            ' Stops both players so no sound outlives the dialog; any error here is ignored.
+            ' Stops both players so no sound outlives the dialog, and lets go of the previewed
+            ' file; any error here is ignored.
             My.Computer.Audio.Stop()
             MdPlayer2.Stop()
+            MdPlayer2.Close()
         Catch ex As Exception
 
         End Try
@@ -144,6 +146,7 @@ Public Class Sound
 
             txtSound.Text = dialog.FileName
         End If
+        dialog.Dispose()
     End Sub
 
     Private Sub btnPlay_Click(sender As Object, e As EventArgs) Handles btnPlay.Click

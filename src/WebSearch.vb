@@ -7,8 +7,10 @@ Imports System.Text.RegularExpressions
 Imports Microsoft.Win32
 
 Public Class WebSearch
-    Private Sub WebSearch_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        pSetUserDataFolderToCacheFolder() 'WebView2の「User Data Folder」をキャッシュフォルダにする
+    Private Async Sub WebSearch_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Awaited, so the control is set up with this environment before InitializeAsync and
+        ' Source would set it up with the default one.
+        Await pSetUserDataFolderToCacheFolder() 'WebView2の「User Data Folder」をキャッシュフォルダにする
 
         Me.WindowState = FormWindowState.Normal
 
@@ -35,12 +37,15 @@ Public Class WebSearch
 
     '===== WebVew2 初期設定 ==============================================================================
     Private Async Sub InitializeAsync()
+        Dim site As Uri = Nothing
+        Uri.TryCreate(txtURL.Text, UriKind.Absolute, site)
         Await WebView21.EnsureCoreWebView2Async(Nothing, Nothing)
 
-        ' Both a user name and a password are needed; they then answer every basic authentication
-        ' prompt.
+        ' Both a user name and a password are needed; they then answer the basic authentication
+        ' prompts of the page's own site (host and port) only.
         If URL(0).UserName <> "" And URL(0).Password <> "" Then
             AddHandler WebView21.CoreWebView2.BasicAuthenticationRequested, Sub(sender, args)
+                                                                               If site Is Nothing OrElse New Uri(args.Uri).Authority <> site.Authority Then Exit Sub
                                                                                args.Response.UserName = URL(0).UserName
                                                                                args.Response.Password = URL(0).Password
                                                                            End Sub
@@ -140,7 +145,9 @@ Public Class WebSearch
         rect.Inflate(1, 1)
         path.AddEllipse(rect)   ' フォームの形状を円に設定
         e.Graphics.DrawPath(Pens.Transparent, path)
-        btnBack.Region = New Region(path)
+        ' Set once: a new region on every paint leaks and asks for another paint.
+        If btnBack.Region Is Nothing Then btnBack.Region = New Region(path)
+        path.Dispose()
     End Sub
 
     Private Sub roundForwardButton_Paint(sender As Object, e As PaintEventArgs) Handles btnForward.Paint
@@ -151,7 +158,9 @@ Public Class WebSearch
         rect.Inflate(1, 1)
         path.AddEllipse(rect)   ' フォームの形状を円に設定
         e.Graphics.DrawPath(Pens.Transparent, path)
-        btnForward.Region = New Region(path)
+        ' Set once: a new region on every paint leaks and asks for another paint.
+        If btnForward.Region Is Nothing Then btnForward.Region = New Region(path)
+        path.Dispose()
     End Sub
 
     Public Sub btnFind_Click(sender As Object, e As EventArgs) Handles btnFind.Click
@@ -160,11 +169,11 @@ Public Class WebSearch
     End Sub
 
     'WebView2の「User Data Folder」をキャッシュフォルダにする関数の定義
-    Private Async Sub pSetUserDataFolderToCacheFolder()
+    Private Async Function pSetUserDataFolderToCacheFolder() As Task
         Dim cacheFolder As String = Path.Combine(Path.GetTempPath(), "webview2cache")
         Dim env = Await CoreWebView2Environment.CreateAsync("", cacheFolder)
         Await WebView21.EnsureCoreWebView2Async(env)
-    End Sub
+    End Function
 
     'ナビゲーション完了時の処理
     Private Async Sub WebView21_NavigationCompleted() Handles WebView21.NavigationCompleted

@@ -147,7 +147,7 @@ Namespace Microsoft.Web.WebView2.WinForms
             If r IsNot Nothing AndAlso r.StatusCode = HttpStatusCode.Unauthorized AndAlso Not authAsked AndAlso
                r.Headers.WwwAuthenticate.Any(Function(a) a.Scheme.Equals("Basic", StringComparison.OrdinalIgnoreCase)) Then
                 authAsked = True
-                Dim args As New Core.CoreWebView2BasicAuthenticationRequestedEventArgs
+                Dim args As New Core.CoreWebView2BasicAuthenticationRequestedEventArgs(r.RequestMessage.RequestUri.AbsoluteUri)
                 _core.OnBasicAuthenticationRequested(args)
                 If args.Response.UserName <> "" Then
                     Fetch(_source, args.Response.UserName, args.Response.Password)
@@ -322,6 +322,12 @@ Namespace Microsoft.Web.WebView2.Core
 
     Public Class CoreWebView2BasicAuthenticationRequestedEventArgs
         Inherits EventArgs
+        Public ReadOnly Property Uri As String
+
+        Friend Sub New(uri As String)
+            Me.Uri = uri
+        End Sub
+
         Public ReadOnly Property Response As New CoreWebView2BasicAuthenticationResponse
     End Class
 

@@ -44,6 +44,11 @@ Namespace System.Windows.Media
             Playing.Dispose()
             Playing = Nothing
         End Sub
+
+        Public Sub Close()
+            [Stop]()
+            Source = Nothing
+        End Sub
     End Class
 
 End Namespace

@@ -36,11 +36,12 @@ Public Class AlertSettingsTests
                                       End Sub)
             Invoke(f, "SaveSettings", ini)
             ' Start with Windows is the Run value under HKCU, not a line of the settings file.
-            Dim key = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
+            Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run").Close()
+            Dim startup = Function() Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run").GetValue(f.ProductName)
             f.chkWinStartup.Checked = True
-            Assert.EndsWith(" /fromStartup", CStr(key.GetValue(f.ProductName)))
+            Assert.EndsWith(" /fromStartup", CStr(startup()))
             f.chkWinStartup.Checked = False
-            Assert.Null(key.GetValue(f.ProductName))
+            Assert.Null(startup())
         End Using
         DefaultVolume = 0 : MailSbj = "" : MsgFontSize = 0
         Using f As New Form1
@@ -51,6 +52,29 @@ Public Class AlertSettingsTests
             Assert.True(f.chkUseSSL.Checked)
             Assert.Equal({40, 12}, {DefaultVolume, MsgFontSize})
             Assert.Equal("更新 <%T>", MailSbj)
+        End Using
+        File.Delete(ini)
+    End Sub
+
+    ' Mail alerts switched on with no server: leaving the alert tab is refused and mail is off.
+    <Fact>
+    Public Sub LeavingTheAlertTabWithMailButNoServerIsRefused()
+        Dim ini = Path.GetTempFileName()
+        File.WriteAllText(ini, Notify & "ByPopup=True" & vbCrLf & "ByMail=False" & vbCrLf & "[Mail]" & vbCrLf & "UseSSL=False" & vbCrLf)
+        Using f As New Form1
+            NURL = 0 : ReDim URL(1)
+            Invoke(f, "GetSettings", ini)
+            f.TabControl1.SelectedIndex = 1
+            f.chkByMail.Checked = True
+            Dim said = ""
+            Dim leave As New TabControlCancelEventArgs(f.tbCheck, 0, False, TabControlAction.Selecting)
+            Run(f, "TabControl1_Selecting", Sub(d)
+                                                said = DirectCast(d, MsgDialog).lblMsg.Text
+                                                Yes(d)
+                                            End Sub, f.TabControl1, leave)
+            Assert.Equal(Global.WebCheckM.My.Resources.Error_MailServer, said)
+            Assert.True(leave.Cancel)
+            Assert.False(f.chkByMail.Checked)
         End Using
         File.Delete(ini)
     End Sub

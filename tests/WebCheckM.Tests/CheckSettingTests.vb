@@ -67,4 +67,60 @@ Public Class CheckSettingTests
         Assert.Equal(2, f.lstCheck.Items.Count)
         f.Dispose()
     End Sub
+
+    ' A pause slot refused on OK, then Cancel: the page keeps its pause settings.
+    <Fact>
+    Public Sub RefusedPauseSlotLeavesThePauseSettings()
+        Dim f = NewList("A")
+        URL(1).PauseCheck = True
+        URL(1).PauseTime1 = "8  1:00  2:00"
+        f.lstCheck.SelectedIndex = 0
+        Dim kept As URLInfo = Nothing
+        Run(f, "btnEdit_Click", Sub(d)
+                                    If TypeOf d Is CheckSetting Then
+                                        DirectCast(d, CheckSetting).btnPause.PerformClick()
+                                        kept = URL(0)
+                                        DirectCast(d, CheckSetting).btnCancel.PerformClick()
+                                    ElseIf TypeOf d Is PauseTimeZone Then
+                                        Dim p = DirectCast(d, PauseTimeZone)
+                                        p.cmbToHour1.Text = " 5"
+                                        p.cmbDay2.SelectedIndex = 8 : p.cmbFromHour2.Text = " 5"
+                                        p.btnOK.PerformClick()
+                                        p.btnCancel.PerformClick()
+                                    Else
+                                        Yes(d)
+                                    End If
+                                End Sub)
+        Assert.True(kept.PauseCheck)
+        Assert.Equal("8  1:00  2:00", kept.PauseTime1)
+        f.Dispose()
+    End Sub
+
+    ' The page's text in full view: a selection offers its region; find next then shows one
+    ' position, which is no region to take.
+    <Fact>
+    Public Sub FindNextAfterASelectionOffersNoRegion()
+        Using cs As New CheckSetting, ds As New DispSource
+            ds.Owner = cs
+            ds.Text = Global.WebCheckM.My.Resources.Source_All
+            ds.RichTextBox1.Text = "abc abc abc abc"
+            ds.Show()
+            ds.cmbFind.Text = "abc"
+            Invoke(ds, "btnFind_Click")
+            ds.RichTextBox1.Select(4, 7)
+            Invoke(ds, "RichTextBox1_MouseUp", ds, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+            Assert.True(ds.btnRegion.Visible)
+            Invoke(ds, "btnFind_Click")
+            ds.btnRegion.PerformClick()
+            Assert.False(ds.btnRegion.Visible)
+            Assert.Equal({0D, 100D}, {cs.udRegionTop.Value, cs.udRegionBottom.Value})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AuthenticationMasksThePassword()
+        Using a As New Authentication
+            Assert.NotEqual(ControlChars.NullChar, a.txtPassword.PasswordChar)
+        End Using
+    End Sub
 End Class

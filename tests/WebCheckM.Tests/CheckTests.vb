@@ -10,7 +10,7 @@ Public Class CheckTests
     ' Serves Pages, noting each path asked for.
     Private ReadOnly Srv As Net.HttpListener = Serve(Function(c)
                                                          Hits.Enqueue(c.Request.Url.AbsolutePath)
-                                                         Return "<html><head><meta charset=""utf-8""></head><body>" & Pages(c.Request.Url.AbsolutePath) & "</body></html>"
+                                                         Return "<html><head><meta charset=utf-8></head><body>" & Pages(c.Request.Url.AbsolutePath) & "</body></html>"
                                                      End Function)
     Private ReadOnly Adr As String = Srv.Prefixes.First()
 
@@ -60,6 +60,13 @@ Public Class CheckTests
             File.WriteAllText(AppDataDir & "WebPage1.html", "0") ' the due page changed: an alert with history
             Dim p = Global.WebCheckM.My.MyProject.Forms.PopupMessage
             p.Show() : p.btnUpdHist.Visible = False ' as an earlier alert without history left it
+            ' That alert's sound (not WAV) still plays; this alert waits until it is stopped.
+            Dim sound = Path.ChangeExtension(Path.GetTempFileName(), ".mp3")
+            File.WriteAllBytes(sound, New Byte(100) {})
+            f.chkChime.Checked = True : f.chkWaitSoundComplete.Checked = True : DefaultSound = sound
+            p.btnStopSound.Visible = True
+            Dim stopper As New Timer With {.Interval = 1000, .Enabled = True}
+            AddHandler stopper.Tick, Sub() p.btnStopSound.PerformClick()
             Invoke(f, "cmdStart_Click")
             Assert.False(f.Visible)
             Dim sw = Stopwatch.StartNew()
@@ -73,6 +80,7 @@ Public Class CheckTests
             Assert.True(URL(3).Paused)
             Assert.Contains("** Started at", File.ReadAllText(LogFilePath))
             Assert.True(p.btnUpdHist.Visible)
+            stopper.Dispose()
             p.Close()
         End Using
     End Sub

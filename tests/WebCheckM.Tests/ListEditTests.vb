@@ -76,6 +76,16 @@ Public Class ListEditTests
         Invoke(f, "ContextMenuStrip2_ItemClicked", menu, New ToolStripItemClickedEventArgs(menu.Items(2)))
         Assert.True(URL(1).NoCheck)
         Assert.Equal("(1)X A", f.lstCheck.Items(0))
+        ' With no old page the history item moves up one place; it still shows the history.
+        File.Delete(OldPageDir & "WebPage1.html")
+        rightClick(0)
+        menu.Items(5).Select()
+        Dim asked = ""
+        Run(f, "ContextMenuStrip2_ItemClicked", Sub(d)
+                                                    asked = DirectCast(d, MsgDialog).lblMsg.Text
+                                                    d.Close()
+                                                End Sub, menu, New ToolStripItemClickedEventArgs(menu.Items(5)))
+        Assert.StartsWith("更新履歴を表示しますか", asked)
         f.Dispose()
     End Sub
 End Class
