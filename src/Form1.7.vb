@@ -53,11 +53,11 @@ Partial Friend Class Form1
 
     Private Sub TabControl1_Selecting(ByVal sender As Object, ByVal e As TabControlCancelEventArgs) Handles TabControl1.Selecting
 
-        ' Tabs cannot be switched while a check is running. During Selecting, SelectedIndex is
-        ' still the tab being left.
+        ' Tabs cannot be switched while a check is running. e.TabPageIndex is the tab being
+        ' selected, so the checks below run when the alert settings tab (1) is left.
         If CheckNow Then
             e.Cancel = True
-        ElseIf TabControl1.SelectedIndex = 1 Then
+        ElseIf e.TabPageIndex <> 1 Then
             '音声再生停止
             Try
                 My.Computer.Audio.Stop()
