@@ -100,6 +100,7 @@ Public Class CheckSettingTests
     ' position, which is no region to take.
     <Fact>
     Public Sub FindNextAfterASelectionOffersNoRegion()
+        FormSizePath = Path.GetTempFileName()
         Using cs As New CheckSetting, ds As New DispSource
             ds.Owner = cs
             ds.Text = Global.WebCheckM.My.Resources.Source_All

@@ -32,6 +32,7 @@ Public Class WebSearchTests
         URL(0).UserName = "user"
         URL(0).Password = "pass"
         TextOnScreen = False
+        FormSizePath = Path.GetTempFileName()
         Using ws As New WebSearch
             Browse(ws, ownSrv.Prefixes.First())
             Assert.Contains("会員ページ", WV2wp)
