@@ -275,15 +275,6 @@ Partial Friend Class Form1
                     AddressOf customCertValidation)
                 stm.AuthenticateAsClient(serv)
                 System.Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
-
-                ' After STARTTLS the server has forgotten the first EHLO, so it is sent again.
-                If port = 587 Then
-                    tm = "EHLO"
-                    res = StreamWriteAndRead(stm, "EHLO " & hostname & vbCrLf, cset)
-                    If Not res.StartsWith("2") Then
-                        Return res & " [EHLO]"
-                    End If
-                End If
             End If
 
             ' On other ports the greeting and EHLO are read only after the optional SSL wrap, so
@@ -295,6 +286,12 @@ Partial Friend Class Form1
                 If Not res.StartsWith("2") Then
                     Return res & " [Response]"
                 End If
+
+            End If
+
+            ' On port 587 EHLO is sent again inside the encrypted stream, as the server has
+            ' forgotten the one sent before STARTTLS.
+            If port <> 587 Or ssl Then
 
                 tm = "EHLO"
                 res = StreamWriteAndRead(stm, "EHLO " & hostname & vbCrLf, cset)
