@@ -1,5 +1,5 @@
 ' Form1, the main window: the start (settings into the list, Form1 as the main form) and the
-' character-level difference highlight of Form1.8.
+' character-level difference highlight of Form1.WebPageCheck.
 Public Class Form1Tests
 
     <Fact>
@@ -26,7 +26,7 @@ Public Class Form1Tests
         Global.WebCheckM.My.MyProject.Forms.Form1.Dispose()
     End Sub
 
-    ' Builds the edit graph and walks it back from the far corner as Form1.8 does, returning the
+    ' Builds the edit graph and walks it back from the far corner as WebPageCheck does, returning the
     ' positions marked yellow (only in the new line) and cyan (only in the old line).
     <Fact>
     Public Sub EditGraphWalkMarksExactlyTheChangedCharacters()
