@@ -6,10 +6,7 @@ Imports System.IO
 
 Partial Friend Class Form1
 	Inherits System.Windows.Forms.Form
-	'
-	'
-	'
-	'
+
 	Private Sub SetSummary(ByVal iurl As Integer)
 		'summary 作成
 		With URL(iurl)
@@ -306,7 +303,7 @@ Partial Friend Class Form1
 
 	End Sub
 
-	Private Sub btnSoundFile_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnSetSound.Click
+	Private Sub btnSetSound_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnSetSound.Click
 		Dim f As New Sound
 		f.txtSound.Text = DefaultSound
 		f.udVolume.Value = DefaultVolume
@@ -383,7 +380,7 @@ Partial Friend Class Form1
 		End If
 	End Sub
 
-	Private Sub cmbServerPort_LostFocus1(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbServerPort.LostFocus
+	Private Sub cmbServerPort_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbServerPort.LostFocus
 		'SSL検査
 		If (ServerPort = 465 Or ServerPort = 587) And Not chkUseSSL.Checked Then
 			MyMsgBox(My.Resources.Port_Check, , AppName)
@@ -431,12 +428,12 @@ Partial Friend Class Form1
 
 	Private Sub btnShowAlertHistory_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnShowAlertHistory.Click
 		If File.Exists(AlertHistoryFile) Then
-			Dim rwt As String = File.ReadAllText(AlertHistoryFile)
+			Dim historyRtf As String = File.ReadAllText(AlertHistoryFile)
 			With DispAlertHistory
 				Try
 					' The history file is read as RTF. If the Rtf setter rejects it, the message
 					' is shown and the window stays hidden.
-					.RichTextBox1.Rtf = rwt
+					.RichTextBox1.Rtf = historyRtf
 					.Show()
 				Catch ex As Exception
 					MyMsgBox(ex.Message, , AppName)
@@ -536,12 +533,12 @@ Partial Friend Class Form1
 			'テキストを描画
 			Dim s As String = .TabPages(e.Index).Text
 			Dim f As New Font(e.Font.Name, e.Font.Size, FontStyle.Bold)
-			Dim backB As New SolidBrush(System.Drawing.SystemColors.ControlText)
+			Dim textBrush As New SolidBrush(System.Drawing.SystemColors.ControlText)
 			Dim sf As New StringFormat()
 			sf.Alignment = StringAlignment.Center
 			sf.LineAlignment = StringAlignment.Center
-			e.Graphics.DrawString(s, f, backB, e.Bounds, sf)
-			b.Dispose() : f.Dispose() : backB.Dispose() : sf.Dispose()
+			e.Graphics.DrawString(s, f, textBrush, e.Bounds, sf)
+			b.Dispose() : f.Dispose() : textBrush.Dispose() : sf.Dispose()
 		End With
 	End Sub
 

@@ -162,23 +162,23 @@ Partial Friend Class Form1
         Dim i As Integer
 
         Try
-            Dim lenA As Integer = str1.Length - 1
-            Dim lenB As Integer = str2.Length - 1
-            Dim loopTo As Integer = lenA
-            If loopTo > lenB Then loopTo = lenB
-            If loopTo < 0 Then
+            Dim lastA As Integer = str1.Length - 1
+            Dim lastB As Integer = str2.Length - 1
+            Dim lastCommon As Integer = lastA
+            If lastCommon > lastB Then lastCommon = lastB
+            If lastCommon < 0 Then
                 FirstDifferentChar = -1
                 Exit Function
             End If
-            For i = 0 To loopTo
+            For i = 0 To lastCommon
                 If str1.Substring(i, 1) <> str2.Substring(i, 1) Then
                     FirstDifferentChar = i
                     Exit Function
                 End If
             Next
 
-            If Not (lenA = lenB) Then
-                FirstDifferentChar = loopTo + 1
+            If Not (lastA = lastB) Then
+                FirstDifferentChar = lastCommon + 1
                 Exit Function
             End If
 
@@ -274,8 +274,7 @@ Partial Friend Class Form1
         If CheckLog Then
             ' The stop branch of cmdExit_Click disables cmdExit, so a disabled button here means
             ' the user stopped the check.
-            Dim cLgw As String = If(cmdExit.Enabled, "ended", "stopped")
-            WriteLog("** CheckNow " & cLgw & " at " & Now.ToString("yyyy/MM/dd HH:mm:ss") & vbCrLf & vbCrLf & vbCrLf)
+            WriteLog("** CheckNow " & If(cmdExit.Enabled, "ended", "stopped") & " at " & Now.ToString("yyyy/MM/dd HH:mm:ss") & vbCrLf & vbCrLf & vbCrLf)
         End If
 
         cmdCheckNow.Enabled = True : cmdStart.Enabled = True : cmdVersion.Enabled = True
@@ -584,17 +583,17 @@ Partial Friend Class Form1
     Private Function Encrypt(ByVal text As String, ByVal key As String) As String
         If text = "" Or key = "" Then Return ""
         key &= AesKey : key = key.Substring(0, 16)
-        Dim password As New System.Security.Cryptography.AesCryptoServiceProvider
-        password.BlockSize = 128
-        password.KeySize = 128
-        password.IV = System.Text.Encoding.UTF8.GetBytes(AesIV)
-        password.Key = System.Text.Encoding.UTF8.GetBytes(key)
-        password.Mode = System.Security.Cryptography.CipherMode.CBC
-        password.Padding = System.Security.Cryptography.PaddingMode.PKCS7
-        Dim encriptedtext As Byte() = System.Text.Encoding.Unicode.GetBytes(text)
-        Using encryptor As System.Security.Cryptography.ICryptoTransform = password.CreateEncryptor()
-            Dim encript As Byte() = encryptor.TransformFinalBlock(encriptedtext, 0, encriptedtext.Length)
-            Return Convert.ToBase64String(encript)
+        Dim aes As New System.Security.Cryptography.AesCryptoServiceProvider
+        aes.BlockSize = 128
+        aes.KeySize = 128
+        aes.IV = System.Text.Encoding.UTF8.GetBytes(AesIV)
+        aes.Key = System.Text.Encoding.UTF8.GetBytes(key)
+        aes.Mode = System.Security.Cryptography.CipherMode.CBC
+        aes.Padding = System.Security.Cryptography.PaddingMode.PKCS7
+        Dim plainBytes As Byte() = System.Text.Encoding.Unicode.GetBytes(text)
+        Using encryptor As System.Security.Cryptography.ICryptoTransform = aes.CreateEncryptor()
+            Dim cipherBytes As Byte() = encryptor.TransformFinalBlock(plainBytes, 0, plainBytes.Length)
+            Return Convert.ToBase64String(cipherBytes)
         End Using
     End Function
 

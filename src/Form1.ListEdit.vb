@@ -275,7 +275,6 @@ Partial Friend Class Form1
         If CheckNow Then Exit Sub
         Dim s1 As String
         Dim i, na As Integer
-        Dim ex As Exception
 
         s1 = MyInputBox(My.Resources.Input_Comment, My.Resources.Comment_Line, "<>")
         If s1 Is String.Empty Then Exit Sub
@@ -296,7 +295,7 @@ Partial Friend Class Form1
                     lstCheck.Items.Add(lstCheck.Items(i - 1))
                 End If
             Next
-        Catch ex
+        Catch ex As Exception
         End Try
         NURL += 1
         With URL(URLIndex)
@@ -322,8 +321,8 @@ Partial Friend Class Form1
     Private Sub btnUp_Click(sender As Object, e As EventArgs) Handles btnUp.Click
         If CheckNow Then Exit Sub
         Dim MveIdx(NURL) As Integer '上に移動するアイテムの指標
-        Dim n, m, nn, k, mv, pos, ntt As Integer
-        Dim s1, s2, s0, str0 As String
+        Dim n, m, nn, k, mv, pos, nPassed As Integer
+        Dim s1, s2, s0, movedText As String
 
         lstCheck.Enabled = False
         ''列の先頭に来たアイテムを選択していたら終了
@@ -353,7 +352,7 @@ Partial Friend Class Form1
 
             '一時保存
             URL(0) = URL(m)
-            str0 = lstCheck.Items(m - 1)
+            movedText = lstCheck.Items(m - 1)
             If URL(m).Adr <> "" Then MoveHtmlFile(m, 0)
 
             ''アイテムのインデックス部、除去(:の索引)
@@ -364,9 +363,9 @@ Partial Friend Class Form1
             If nn > 0 Then s0 = s0.Substring(0, nn + 1)
 
             ''移動分だけ下げる
-            ntt = 0
+            nPassed = 0
             ' Each numbered entry the moved item passes goes down one place and gains one number,
-            ' and ntt counts them. An item "(7)" passing "(5)" and "(6)" leaves them as "(6)" and
+            ' and nPassed counts them. An item "(7)" passing "(5)" and "(6)" leaves them as "(6)" and
             ' "(7)" and becomes "(5)".
             For nn = m To k + 1 Step -1
                 URL(nn) = URL(nn - 1)
@@ -379,7 +378,7 @@ Partial Friend Class Form1
                     ''アイテムのインデックス部、更新
                     s1 = URL(nn).IDxLabel
                     If s1 <> "" Then
-                        ntt += 1    'インデックスをカウント
+                        nPassed += 1    'インデックスをカウント
                         pos = s1.IndexOf(")")
                         If pos > 0 Then
                             s2 = "(" & (Integer.Parse(s1.Substring(1, pos - 1)) + 1).ToString & s1.Substring(pos)
@@ -392,14 +391,14 @@ Partial Friend Class Form1
             Next
 
             URL(k) = URL(0)
-            lstCheck.Items(k - 1) = str0
+            lstCheck.Items(k - 1) = movedText
             If URL(k).Adr <> "" Then MoveHtmlFile(0, k)
 
             If s0 <> "" Then
                 ''移動後のアイテムのインデックス部、更新
                 pos = s0.IndexOf(")")
                 If pos > 0 Then
-                    s2 = "(" & (Integer.Parse(s0.Substring(1, pos - 1)) - ntt).ToString & s0.Substring(pos)
+                    s2 = "(" & (Integer.Parse(s0.Substring(1, pos - 1)) - nPassed).ToString & s0.Substring(pos)
                     URL(k).IDxLabel = Replace(URL(k).IDxLabel, s0, s2, 1, 1, CompareMethod.Text)
                     URL(k).Summary = Replace(URL(k).Summary, s0, s2, 1, 1, CompareMethod.Text)
                     lstCheck.Items(k - 1) = Replace(lstCheck.Items(k - 1), s0, s2, 1, 1, CompareMethod.Text)
@@ -430,8 +429,8 @@ Partial Friend Class Form1
     Private Sub btnDown_Click(sender As Object, e As EventArgs) Handles btnDown.Click
         If CheckNow Then Exit Sub
         Dim MveIdx(NURL) As Integer '下に移動するアイテムの指標
-        Dim n, m, nn, k, mv, i, pos, ntt As Integer
-        Dim s0, s1, s2, str0 As String
+        Dim n, m, nn, k, mv, i, pos, nPassed As Integer
+        Dim s0, s1, s2, movedText As String
         Dim rr As Double
 
         lstCheck.Enabled = False
@@ -463,7 +462,7 @@ Partial Friend Class Form1
 
             '一時保存
             URL(0) = URL(m)
-            str0 = lstCheck.Items(m - 1)
+            movedText = lstCheck.Items(m - 1)
             If URL(m).Adr <> "" Then MoveHtmlFile(m, 0)
 
             ''アイテムのインデックス部、除去(:の索引)
@@ -472,9 +471,9 @@ Partial Friend Class Form1
             If nn > 0 Then s0 = s0.Substring(0, nn + 1)
 
             ''移動分だけ上げる
-            ntt = 0
+            nPassed = 0
             ' Mirror of moving up: passed numbered entries lose one number and the moved item
-            ' gains ntt.
+            ' gains nPassed.
             For nn = m To k - 1
                 URL(nn) = URL(nn + 1)       'URL情報
                 lstCheck.Items(nn - 1) = lstCheck.Items(nn)      'リストの内容
@@ -485,7 +484,7 @@ Partial Friend Class Form1
                     ''アイテムのインデックス部、更新
                     s1 = URL(nn).IDxLabel
                     If s1 <> "" Then
-                        ntt += 1    'インデックスをカウント
+                        nPassed += 1    'インデックスをカウント
                         pos = s1.IndexOf(")")
                         If pos > 0 Then
                             s2 = "(" & (Integer.Parse(s1.Substring(1, pos - 1)) - 1).ToString & s1.Substring(pos)
@@ -498,14 +497,14 @@ Partial Friend Class Form1
             Next
 
             URL(k) = URL(0)       '移動先に内容を置く
-            lstCheck.Items(k - 1) = str0     'リストの内容
+            lstCheck.Items(k - 1) = movedText     'リストの内容
             If URL(k).Adr <> "" Then MoveHtmlFile(0, k)
 
             If s0 <> "" Then
                 ''移動後のアイテムのインデックス部、更新
                 pos = s0.IndexOf(")")
                 If pos > 0 Then
-                    s2 = "(" & (Integer.Parse(s0.Substring(1, pos - 1)) + ntt).ToString & s0.Substring(pos)
+                    s2 = "(" & (Integer.Parse(s0.Substring(1, pos - 1)) + nPassed).ToString & s0.Substring(pos)
                     URL(k).IDxLabel = Replace(URL(k).IDxLabel, s0, s2, 1, 1, CompareMethod.Text)
                     URL(k).Summary = Replace(URL(k).Summary, s0, s2, 1, 1, CompareMethod.Text)
                     lstCheck.Items(k - 1) = Replace(lstCheck.Items(k - 1), s0, s2, 1, 1, CompareMethod.Text)
@@ -514,7 +513,7 @@ Partial Friend Class Form1
         Next
 
         ''選択標示
-        rr = CDbl(lstCheck.Height) / CDbl(lstCheck.ItemHeight) - 1
+        rr = lstCheck.Height / lstCheck.ItemHeight - 1
         m = CInt(rr) + lstCheck.TopIndex
         lstCheck.SelectedIndex = -1
         For n1 As Integer = 1 To n

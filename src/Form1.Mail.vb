@@ -9,10 +9,6 @@ Imports Microsoft.Web.WebView2.Core
 Partial Friend Class Form1
     Inherits System.Windows.Forms.Form
 
-#Region "E-Mail Function"
-
-#End Region
-
 #Region "Crypto Function"
 
     Private Const AesIV As String = "0123456789abcdef"
@@ -220,7 +216,7 @@ Partial Friend Class Form1
 
     Private Function SendMailByTcp(ByVal serv As String, ByVal port As Integer, ByVal ssl As Boolean, ByVal user As String, ByVal pass As String, ByVal frmadr As String, ByVal toadr As String, ByVal ccadr As String, ByVal bccadr As String, ByVal subj As String, ByVal body As String, Optional ByVal cset As String = "") As String
 
-        Dim res As String = "", tm As String = ""
+        Dim res As String = "", stage As String = ""
         If cset = "" Then
             If System.Globalization.CultureInfo.CurrentCulture.Name = System.Globalization.CultureInfo.CreateSpecificCulture("ja-JP").Name Then
                 cset = "ISO-2022-JP"
@@ -234,41 +230,41 @@ Partial Friend Class Form1
             ' the NetworkStream and on the SslStream that replaces it.
             Dim stm As Object
             Dim hostname As String = System.Net.Dns.GetHostName
-            tm = "SMTP server"
+            stage = "SMTP server"
             client = New System.Net.Sockets.TcpClient
             client.Connect(serv, port)
 
-            tm = "GetStream"
+            stage = "GetStream"
             stm = client.GetStream()
 
             ' On port 587 the greeting, EHLO and STARTTLS are exchanged in plain text before the
             ' stream is wrapped below. EHLO is repeated inside the encrypted stream.
             If port = 587 Then
 
-                tm = "Get Response"
+                stage = "Get Response"
                 res = StreamWriteAndRead(stm, "", cset)
                 If Not res.StartsWith("2") Then
                     Return res & " [Response]"
                 End If
 
-                tm = "EHLO"
+                stage = "EHLO"
                 res = StreamWriteAndRead(stm, "EHLO " & hostname & vbCrLf, cset)
                 If Not res.StartsWith("2") Then
                     Return res & " [EHLO]"
                 End If
 
-                tm = "Send STARTTLS"
+                stage = "Send STARTTLS"
                 ' The STARTTLS reply goes into its own variable so res keeps the EHLO reply, whose
                 ' capability list later decides between PLAIN and LOGIN unless EHLO is repeated.
-                Dim cmt As String = StreamWriteAndRead(stm, "STARTTLS" & vbCrLf, cset)
-                If Not cmt.StartsWith("2") Then
-                    Return cmt & " [TLS]"
+                Dim tlsReply As String = StreamWriteAndRead(stm, "STARTTLS" & vbCrLf, cset)
+                If Not tlsReply.StartsWith("2") Then
+                    Return tlsReply & " [TLS]"
                 End If
 
             End If
 
             If ssl Then
-                tm = "Set SSL"
+                stage = "Set SSL"
                 System.Net.ServicePointManager.ServerCertificateValidationCallback =
                 New System.Net.Security.RemoteCertificateValidationCallback(AddressOf customCertValidation)
                 stm = New SslStream(client.GetStream(), False,
@@ -281,7 +277,7 @@ Partial Friend Class Form1
             ' the whole session runs inside the encrypted stream.
             If port <> 587 Then
 
-                tm = "Get Response"
+                stage = "Get Response"
                 res = StreamWriteAndRead(stm, "", cset)
                 If Not res.StartsWith("2") Then
                     Return res & " [Response]"
@@ -293,7 +289,7 @@ Partial Friend Class Form1
             ' forgotten the one sent before STARTTLS.
             If port <> 587 Or ssl Then
 
-                tm = "EHLO"
+                stage = "EHLO"
                 res = StreamWriteAndRead(stm, "EHLO " & hostname & vbCrLf, cset)
                 If Not res.StartsWith("2") Then
                     Return res & " [EHLO]"
@@ -306,7 +302,7 @@ Partial Friend Class Form1
             ' preferred when both mechanisms are offered.
             If res.IndexOf("PLAIN") > 0 Then
 
-                tm = "Send AUTH PLAIN"
+                stage = "Send AUTH PLAIN"
                 res = StreamWriteAndRead(stm, "AUTH PLAIN" & vbCrLf, cset)
                 ' A 502 reply means AUTH is not implemented, so the session goes on
                 ' unauthenticated. Any other reply must be a 3xx challenge.
@@ -318,8 +314,8 @@ Partial Friend Class Form1
                     ' PLAIN takes authorization id, NUL, user id, NUL, password. The user name
                     ' fills both id fields.
                     strb = user & vbNullChar & user & vbNullChar & pass
-                    tm = "AUTH PLAIN, ID PW"
-                    res = StreamWriteAndRead(stm, Enc_Base64_1(strb, cset) & vbCrLf, cset)
+                    stage = "AUTH PLAIN, ID PW"
+                    res = StreamWriteAndRead(stm, EncodeBase64(strb, cset) & vbCrLf, cset)
                     If Not res.StartsWith("2") Then
                         Return res & " [ID, PW]"
                     End If
@@ -327,21 +323,21 @@ Partial Friend Class Form1
 
             ElseIf res.IndexOf("LOGIN") > 0 Then
 
-                tm = "Send AUTH LOGIN"
+                stage = "Send AUTH LOGIN"
                 res = StreamWriteAndRead(stm, "AUTH LOGIN" & vbCrLf, cset)
                 If Not res.StartsWith("502") Then
                     If Not res.StartsWith("3") Then
                         Return res & " [AUTH LOGIN]"
                     End If
 
-                    tm = "AUTH LOGIN, ID"
-                    res = StreamWriteAndRead(stm, Enc_Base64_1(user, cset) & vbCrLf, cset)
+                    stage = "AUTH LOGIN, ID"
+                    res = StreamWriteAndRead(stm, EncodeBase64(user, cset) & vbCrLf, cset)
                     If Not res.StartsWith("3") Then
                         Return res & " [ID]"
                     End If
 
-                    tm = "AUTH LOGIN, PW"
-                    res = StreamWriteAndRead(stm, Enc_Base64_1(pass, cset) & vbCrLf, cset)
+                    stage = "AUTH LOGIN, PW"
+                    res = StreamWriteAndRead(stm, EncodeBase64(pass, cset) & vbCrLf, cset)
                     If Not res.StartsWith("2") Then
                         Return res & " [PW]"
                     End If
@@ -357,7 +353,7 @@ Partial Friend Class Form1
 
             Dim i As Integer, madr As String, ato As String()
 
-            tm = "Send Mail Address & Body"
+            stage = "Send Mail Address & Body"
             ' The list is trimmed as a whole and then per entry; empty entries are skipped. madr
             ' joins the entries with ", " for the To header.
             If toadr <> "" Then toadr = toadr.Trim()
@@ -376,10 +372,10 @@ Partial Friend Class Form1
                 Dim toa As String = ato(i)
                 If toa = "" Then Continue For
                 If frmadr <> "" Then frmadr = frmadr.Trim()
-                Dim teadr As String = New System.Net.Mail.MailAddress(frmadr).Address
+                Dim fromAddr As String = New System.Net.Mail.MailAddress(frmadr).Address
 
                 'From:Toの確認
-                res = StreamWriteAndRead(stm, "MAIL FROM:<" & teadr & ">" & vbCrLf, cset)
+                res = StreamWriteAndRead(stm, "MAIL FROM:<" & fromAddr & ">" & vbCrLf, cset)
                 If Not res.StartsWith("2") Then
                     Return res & " [MAIL FROM]"
                 End If
@@ -396,37 +392,37 @@ Partial Friend Class Form1
                     Return res & " [DATA]"
                 End If
 
-                Dim bb As String = "From: " & frmadr & vbCrLf
-                bb &= "To: " & madr & vbCrLf
+                Dim mailText As String = "From: " & frmadr & vbCrLf
+                mailText &= "To: " & madr & vbCrLf
                 ' This is an RFC 2047 encoded word, e.g. "Hi" in UTF-8 gives "=?UTF-8?B?SGk=?=".
                 ' An empty subject stays empty.
-                bb &= "Subject: " & Enc_Base64_2(subj, cset) & vbCrLf
-                bb &= "MIME-Version: 1.0" & vbCrLf
-                bb &= "Content-Type: text/plain; charset=""" & cset & """" & vbCrLf
+                mailText &= "Subject: " & EncodeMimeHeader(subj, cset) & vbCrLf
+                mailText &= "MIME-Version: 1.0" & vbCrLf
+                mailText &= "Content-Type: text/plain; charset=""" & cset & """" & vbCrLf
                 ' ISO-2022-JP is 7-bit text; other character sets such as UTF-8 carry 8-bit bytes.
-                bb &= "Content-Transfer-Encoding: " & If(cset.ToUpper = "ISO-2022-JP", "7bit", "8bit") & vbCrLf & vbCrLf
-                bb &= body & vbCrLf
+                mailText &= "Content-Transfer-Encoding: " & If(cset.ToUpper = "ISO-2022-JP", "7bit", "8bit") & vbCrLf & vbCrLf
+                mailText &= body & vbCrLf
                 ' Dot-stuffing: every line starting with "." gets one more, e.g. "a" CRLF ".b"
                 ' turns into "a" CRLF "..b". It must run before the terminator is appended, or
                 ' the terminator would be doubled too.
-                bb = bb.Replace(vbCrLf & ".", vbCrLf & "..")
-                bb &= vbCrLf & "." & vbCrLf
+                mailText = mailText.Replace(vbCrLf & ".", vbCrLf & "..")
+                mailText &= vbCrLf & "." & vbCrLf
 
-                res = StreamWriteAndRead(stm, bb, cset)
+                res = StreamWriteAndRead(stm, mailText, cset)
                 If Not res.StartsWith("2") Then
                     Return res & " [Body]"
                 End If
             Next
 
             'QUIT送信
-            tm = "Send QUIT"
+            stage = "Send QUIT"
             res = StreamWriteAndRead(stm, "QUIT" & vbCrLf, cset)
             If Not res.StartsWith("2") Then
                 Return res & " [QUIT]"
             End If
 
         Catch ex As Exception
-            Return ex.Message & " - TCP [" & tm & "]"
+            Return ex.Message & " - TCP [" & stage & "]"
         Finally
             ' Closing the client closes its stream too.
             If client IsNot Nothing Then client.Close()
@@ -461,19 +457,17 @@ Partial Friend Class Form1
         Return res
     End Function
 
-    Private Function Enc_Base64_1(ByVal str As String, ByVal cst As String) As String
+    Private Function EncodeBase64(ByVal str As String, ByVal cst As String) As String
         ' An empty value gives an empty line, so an empty user or password is sent as a bare CRLF.
         If str = "" Then Return ""
         Dim cs As Encoding = Encoding.GetEncoding(cst)
-        Dim enb As String = Convert.ToBase64String(cs.GetBytes(str))
-        Return enb
+        Return Convert.ToBase64String(cs.GetBytes(str))
     End Function
 
-    Private Function Enc_Base64_2(ByVal str As String, ByVal cst As String) As String
+    Private Function EncodeMimeHeader(ByVal str As String, ByVal cst As String) As String
         If str = "" Then Return ""
         Dim cs As Encoding = Encoding.GetEncoding(cst)
-        Dim enb As String = "=?" & cst & "?B?" & Convert.ToBase64String(cs.GetBytes(str)) & "?="
-        Return enb
+        Return "=?" & cst & "?B?" & Convert.ToBase64String(cs.GetBytes(str)) & "?="
     End Function
 
     Private Shared Function customCertValidation(ByVal sender As Object, ByVal cert As X509Certificate, ByVal chain As X509Chain, ByVal errors As SslPolicyErrors) As Boolean

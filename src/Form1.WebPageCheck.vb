@@ -10,13 +10,13 @@ Partial Friend Class Form1
 
         '全てまたは指定された項目について、既存のチェックスレッドを中止してからチェックする
 
-        Dim Samevol As Single
+        Dim SoundVolume As Single
         Dim oldText As String = ""
         Dim DiffStr As String = ""
         Dim DiffInt As Integer
         Dim DiffPos As Integer
         Dim LineFeedPos As Integer
-        Dim Asterisk As String = ""
+        Dim PageAlert As String = ""
         Dim IDxLabel As String = ""
         Dim Diff As String = ""
         Dim StartPos As Integer
@@ -43,8 +43,7 @@ Partial Friend Class Form1
         Dim PageError As Boolean
         Dim PageChecked As Boolean = False
         Dim chkStopwatch As New Stopwatch
-        Dim chkSpan As TimeSpan
-        Dim btnNo As Integer
+        Dim DoneCount As Integer
         Dim AllCount As Integer
         Dim PageStart As Integer
         Dim PageEnd As Integer
@@ -94,23 +93,23 @@ RepeatCheck:
             PageEnd = PageIndex
         End If
         AllCount = PageEnd - PageStart + 1
-        btnNo = 0
+        DoneCount = 0
 
         For i = PageStart To PageEnd
             ' During a manual check, messages are pumped so that a stop request, shown by cmdExit
-            ' being disabled, is seen. Setting btnNo to AllCount makes the end of the method stop
+            ' being disabled, is seen. Setting DoneCount to AllCount makes the end of the method stop
             ' all threads.
             If CheckNow Then
                 Application.DoEvents()
                 If Not cmdExit.Enabled Then
-                    btnNo = AllCount
+                    DoneCount = AllCount
                     Exit For
                 End If
             End If
-            ' An empty slot counts toward btnNo. A slot holding "s" is neither counted nor
+            ' An empty slot counts toward DoneCount. A slot holding "s" is neither counted nor
             ' processed, so it keeps the repeat loop waiting.
             If Wp(i) Is Nothing Then
-                btnNo += 1
+                DoneCount += 1
             ElseIf Wp(i) <> "s" Then
 
                 PageChecked = True
@@ -123,7 +122,7 @@ RepeatCheck:
                 Wp(i) = Nothing
 
                 oldText = ""
-                Asterisk = ""
+                PageAlert = ""
                 DiffStr = ""
                 AlertText = ""
                 Diff = ""
@@ -161,7 +160,7 @@ RepeatCheck:
                         GoTo Skip
                     End If
                     ' A non-empty network status aborts the whole pass. The timer retries in 60
-                    ' seconds, and btnNo = AllCount stops all threads.
+                    ' seconds, and DoneCount = AllCount stops all threads.
                     NetStatus = GetNetworkStatus("")
                     If NetStatus <> "" Then
                         If CheckLog Then
@@ -172,7 +171,7 @@ RepeatCheck:
                                 & vbCrLf & vbCrLf
                         End If
                         Timer1.Interval = 60000
-                        btnNo = AllCount
+                        DoneCount = AllCount
                         Exit For
                     End If
                     If CheckLog Then
@@ -210,7 +209,7 @@ RepeatCheck:
 
                     If File.Exists(p) Then
                         oldText = File.ReadAllText(p, Encoding.UTF8)
-                        ' An empty saved file counts as no baseline. Asterisk is still empty at
+                        ' An empty saved file counts as no baseline. PageAlert is still empty at
                         ' NoOldPage, so no alert is raised.
                         If oldText = "" Then
                             GoTo NoOldPage
@@ -581,22 +580,22 @@ RepeatCheck:
 
                         ' Template placeholders: <%T> is the title, <%NT> the label plus title,
                         ' <%A> the address, <%C> the difference and <%D> the check time.
-                        Asterisk = MsgBody
+                        PageAlert = MsgBody
 
                         ' When the title equals the address, the address line next to the title is
                         ' dropped so it does not appear twice.
                         If URL(i).Title = URL(i).Adr Then
-                            Asterisk = Asterisk.Replace("<%NT>" & vbCrLf & "<%A>", "<%NT>").Replace("<%T>" & vbCrLf & "<%A>", "<%T>")
-                            Asterisk = Asterisk.Replace("<%A>" & vbCrLf & "<%NT>", "<%NT>").Replace("<%A>" & vbCrLf & "<%T>", "<%T>")
+                            PageAlert = PageAlert.Replace("<%NT>" & vbCrLf & "<%A>", "<%NT>").Replace("<%T>" & vbCrLf & "<%A>", "<%T>")
+                            PageAlert = PageAlert.Replace("<%A>" & vbCrLf & "<%NT>", "<%NT>").Replace("<%A>" & vbCrLf & "<%T>", "<%T>")
                         End If
 
-                        Asterisk = Asterisk.Replace("<%T>", URL(i).Title).Replace("<%NT>", URL(i).IDxLabel & URL(i).Title) _
+                        PageAlert = PageAlert.Replace("<%T>", URL(i).Title).Replace("<%NT>", URL(i).IDxLabel & URL(i).Title) _
                                             .Replace("<%A>", URL(i).Adr) _
                                             .Replace("<%C>", DiffStr).Replace("<%D>", URL(i).LastChecked)
-                        Asterisk += vbCrLf
+                        PageAlert += vbCrLf
 
                         If URL(i).OptMsg <> "" Then
-                            Asterisk += "<追加のコメント>" & vbCrLf & URL(i).OptMsg & vbCrLf
+                            PageAlert += "<追加のコメント>" & vbCrLf & URL(i).OptMsg & vbCrLf
                         End If
 
                         '旧ページへリンクするためのページ番号リスト作成
@@ -604,7 +603,7 @@ RepeatCheck:
                             ' Only alerts that contain an old-text section get an index here.
                             ' These indices are later taken one per section when links to the old
                             ' pages are added.
-                            If Asterisk.Contains("(" & My.Resources.Old_String & ") " & vbCrLf) Then
+                            If PageAlert.Contains("(" & My.Resources.Old_String & ") " & vbCrLf) Then
                                 LinkOld += i.ToString & ";"
                             End If
                         End If
@@ -631,12 +630,12 @@ RepeatCheck:
                         URL(i).LastUpdated = URL(i).LastChecked
 
                     Else
-                        Asterisk = ""
+                        PageAlert = ""
                     End If
 
-' Reached directly with Asterisk empty when no baseline exists.
+' Reached directly with PageAlert empty when no baseline exists.
 NoOldPage:
-                    If Asterisk <> "" Then
+                    If PageAlert <> "" Then
 
                         p = AppDataDir & "WebPage" & i.ToString & ".html"
                         htmPath = OldPageDir & "WebPage" & i.ToString & ".html"
@@ -742,11 +741,11 @@ NoOldPage:
                                         ' The message reports the MHT error and names the PDF
                                         ' path.
                                         dummy = ex0.Message & vbCrLf & "In creating " & p
-                                        Dim dummy1 As String = ex0.ToString() & vbCrLf & "In creating " & p
+                                        Dim logDetail As String = ex0.ToString() & vbCrLf & "In creating " & p
                                         If dummy <> "" Then
                                             If CheckLog Then
-                                                dummy1 = dummy1.Replace(vbCrLf & vbCrLf, vbCrLf)
-                                                LogText += vbCrLf & dummy1 & vbCrLf & vbCrLf
+                                                logDetail = logDetail.Replace(vbCrLf & vbCrLf, vbCrLf)
+                                                LogText += vbCrLf & logDetail & vbCrLf & vbCrLf
                                             End If
                                             If CheckNow Then
                                                 dummy = dummy.Replace(vbCrLf & vbCrLf, vbCrLf)
@@ -765,9 +764,9 @@ NoOldPage:
                             End If
                         End If
 
-                    End If  'If Asterisk <> ""
+                    End If  'If PageAlert <> ""
 
-                    If Asterisk <> "" Then
+                    If PageAlert <> "" Then
                         If CheckNow Then
                             ' NoUpd counts changed pages during a manual check.
                             NoUpd += 1
@@ -789,19 +788,19 @@ NoOldPage:
                             URL(i).optMailBody = MsgHeader.Replace("<%T>", TitleList).Replace("<%NT>", IDxLabelList).Replace("<%A>", AdrList) _
                                            .Replace("<%D>", URL(i).LastChecked)
                             If URL(i).optMailBody <> "" Then URL(i).optMailBody += vbCrLf & vbCrLf
-                            URL(i).optMailBody += Asterisk
+                            URL(i).optMailBody += PageAlert
                         End If
 
                         ' Newer alerts go in front of older ones, separated by a tab and a line
                         ' break. The highlighting loop below looks for that tab to jump to the
                         ' next section.
                         If UpdMsg <> "" Then UpdMsg = vbTab & vbCrLf & UpdMsg
-                        UpdMsg = Asterisk & UpdMsg
+                        UpdMsg = PageAlert & UpdMsg
 
                         ' When several changed pages have their own sound, the last one wins.
                         If URL(i).CustomSound <> "" Then
                             sndPath = URL(i).CustomSound
-                            Samevol = URL(i).CustomVolume / 100
+                            SoundVolume = URL(i).CustomVolume / 100
                         End If
 
                         If AlertHistory Then
@@ -872,7 +871,7 @@ NextURL:
                     htm = htm.Replace(vbCrLf & vbCrLf, vbCrLf)
 
                     dummy = ""
-                    If Not htm.Contains(URL(i).LastChecked.ToString) Then
+                    If Not htm.Contains(URL(i).LastChecked) Then
                         dummy = URL(i).LastChecked & vbCrLf
                     End If
 
@@ -957,9 +956,8 @@ Skip:
 
         ' A single-page check repeats every 200 ms for up to 300 seconds. It ends on the pass that
         ' finds the slot empty, which is at least one pass after the page was processed.
-        If PageIndex > 0 And btnNo = 0 Then
-            chkSpan = chkStopwatch.Elapsed
-            If chkSpan.TotalSeconds <= 300 Then
+        If PageIndex > 0 And DoneCount = 0 Then
+            If chkStopwatch.Elapsed.TotalSeconds <= 300 Then
                 Thread.Sleep(200)
                 GoTo RepeatCheck
             End If
@@ -967,16 +965,15 @@ Skip:
 
         ' A manual check repeats until every slot in range is empty, or until 300 seconds have
         ' passed.
-        If CheckNow And btnNo < AllCount Then
-            chkSpan = chkStopwatch.Elapsed
-            If chkSpan.TotalSeconds <= 300 Then
+        If CheckNow And DoneCount < AllCount Then
+            If chkStopwatch.Elapsed.TotalSeconds <= 300 Then
                 Thread.Sleep(200)
                 GoTo RepeatCheck
             End If
         End If
 
         '全てのスレッドを停止
-        If btnNo = AllCount Then
+        If DoneCount = AllCount Then
             AbortAllThreads()
             ReDim Wp(NURL)
             ReDim Thr(NURL)
@@ -1239,7 +1236,7 @@ Skip:
                             ' are used.
                             If sndPath = "" Then
                                 sndPath = DefaultSound
-                                Samevol = DefaultVolume / 100
+                                SoundVolume = DefaultVolume / 100
                             End If
                             If WaitSoundComplete Then
                                 ' The popup's stop button stays visible while a sound plays, so
@@ -1256,7 +1253,7 @@ Skip:
                                 ' The volume is scaled to 16 bits, padded to 4 hex digits and
                                 ' repeated for the left and right channels. For example, 0.25
                                 ' gives 16384, so "4000" becomes &H40004000.
-                                Dim vol = "000" & Hex(65535 * Samevol)
+                                Dim vol = "000" & Hex(65535 * SoundVolume)
                                 vol = vol.Substring(vol.Length - 4, 4)
                                 waveOutSetVolume(0, CLng("&H" & vol & vol))
                                 If WaitSoundComplete Then
@@ -1272,7 +1269,7 @@ Skip:
                                 ' Files other than WAV play through MediaPlayer, whose volume
                                 ' ranges from 0 to 1.
                                 MdPlayer.Open(New Uri(sndPath))
-                                MdPlayer.Volume = Samevol
+                                MdPlayer.Volume = SoundVolume
                                 MdPlayer.Play()
                                 PopupMessage.btnStopSound.Visible = True
                             End If

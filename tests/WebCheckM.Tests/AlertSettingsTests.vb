@@ -25,7 +25,7 @@ Public Class AlertSettingsTests
             f.txtSmtpUserName.Text = "user"
             f.txtSmtpPassword.Text = "秘密"
             f.cmbServerPort.Text = "465"
-            Run(f, "btnSoundFile_Click", Sub(d)
+            Run(f, "btnSetSound_Click", Sub(d)
                                              DirectCast(d, Sound).udVolume.Value = 40
                                              DirectCast(d, Sound).btnOK.PerformClick()
                                          End Sub)
