@@ -2,7 +2,7 @@ Imports System.Globalization
 Imports System.Threading
 
 Public Class ChangeLocale
-    Private Sub Start_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub ChangeLocale_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         'create the culture info object for the localization to be set on the thread
         Dim cultureInfo As CultureInfo = CultureInfo.CreateSpecificCulture("en-US")
 

@@ -1,6 +1,6 @@
 Public Class DispExtract
 
-    Private Sub MyMsgBox_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub DispExtract_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Dim desktop_width As Integer
         Dim desktop_height As Integer

@@ -60,10 +60,10 @@ Public Class DispSource
         If FindList <> "" Then
             ' FormClosing writes every item followed by LF, so the last split element is always
             ' empty. Length - 2 skips it.
-            Dim strArray As String() = FindList.Split(New Char() {Chr(&HA)})
-            j = strArray.Length - 2
+            Dim findItems As String() = FindList.Split(New Char() {ControlChars.Lf})
+            j = findItems.Length - 2
             For i = 0 To j
-                cmbFind.Items.Add(strArray(i))
+                cmbFind.Items.Add(findItems(i))
             Next
             cmbFind.Text = FindWord
         End If
@@ -132,7 +132,7 @@ Public Class DispSource
         Dim i As Integer
         FindList = ""
         For i = 0 To cmbFind.Items.Count - 1
-            FindList &= cmbFind.Items(i).ToString & Chr(&HA)
+            FindList &= cmbFind.Items(i).ToString & vbLf
         Next
         ' Size is saved only in the Normal state, so maximized or minimized bounds never overwrite
         ' it.

@@ -19,9 +19,9 @@ Partial Class Form1
             ' Files of 3 bytes or fewer skip the check and use Encoding.Default. Longer files use
             ' UTF-8 with a BOM, or else the current culture's ANSI code page.
             If fs.Length > 3 Then
-                Dim str(2) As Byte
-                fs.Read(str, 0, 3)
-                If (str(0) = bom(0) And str(1) = bom(1) And str(2) = bom(2)) Then
+                Dim head(2) As Byte
+                fs.Read(head, 0, 3)
+                If (head(0) = bom(0) And head(1) = bom(1) And head(2) = bom(2)) Then
                     fcode = System.Text.Encoding.UTF8
                 Else
                     fcode = System.Text.Encoding.GetEncoding(Thread.CurrentThread.CurrentCulture.TextInfo.ANSICodePage)
@@ -40,29 +40,29 @@ Partial Class Form1
     End Function
 
     Private Function ReadIniSection(ByRef iniStr As String, section As String) As String 'return section string, cut iniStr
-        Dim section1, section2, pos As Integer
+        Dim bodyStart, bodyEnd, pos As Integer
         Dim Result As String = ""
 
         pos = iniStr.IndexOf("[" & section & "]" & vbCrLf)
         If pos > -1 Then
             ' Skips the header and its line break: "[" + "]" + CRLF is 4 characters. For "[Main]"
-            ' + CRLF at pos 0, section1 = 0 + 4 + 4 = 8.
-            section1 = pos + section.Length + 4
+            ' + CRLF at pos 0, bodyStart = 0 + 4 + 4 = 8.
+            bodyStart = pos + section.Length + 4
             ' The section body ends at the line break before the next "[" header, or at the end of
             ' the text. The body never includes that closing CRLF.
-            section2 = iniStr.IndexOf(vbCrLf & "[", section1)
-            If section2 = -1 Then section2 = iniStr.Length
-            If section2 > section1 Then
-                Result = iniStr.Substring(section1, section2 - section1)
+            bodyEnd = iniStr.IndexOf(vbCrLf & "[", bodyStart)
+            If bodyEnd = -1 Then bodyEnd = iniStr.Length
+            If bodyEnd > bodyStart Then
+                Result = iniStr.Substring(bodyStart, bodyEnd - bodyStart)
                 Dim s As String
                 If pos = 0 Then
                     s = ""
                 Else
-                    s = iniStr.Substring(0, section1)
+                    s = iniStr.Substring(0, bodyStart)
                 End If
                 ' Skips the 2-character CRLF, so the remaining text resumes at the next "["
                 ' header.
-                If (section2 + 1) < iniStr.Length Then s = s & iniStr.Substring(section2 + 2)
+                If (bodyEnd + 1) < iniStr.Length Then s = s & iniStr.Substring(bodyEnd + 2)
                 ' The caller's string is cut by reference, so later searches only see what
                 ' remains.
                 iniStr = s
@@ -115,13 +115,13 @@ Partial Class Form1
         ' writes stop here. btnAdd then calls this handler itself once the list is on again.
         If lstCheck.Enabled = False Then Exit Sub
 
-        Dim i, max, Nenable As Integer
-        max = 0
+        Dim i, Ndisable, Nenable As Integer
+        Ndisable = 0
         Nenable = 0
-        ' max counts disabled entries and Nenable counts enabled ones. List index i is URL(i + 1).
+        ' Ndisable counts disabled entries and Nenable counts enabled ones. List index i is URL(i + 1).
         For Each i In lstCheck.SelectedIndices
             If URL(i + 1).NoCheck = True Then
-                max = max + 1
+                Ndisable = Ndisable + 1
             Else
                 Nenable = Nenable + 1
             End If
@@ -129,8 +129,8 @@ Partial Class Form1
         btnOnOff.Text = "ON/OFF"
         ' Shows the action that applies to the whole selection. All enabled gives "OFF", all
         ' disabled gives "ON", a mix gives "ON/OFF".
-        If max = 0 And Nenable > 0 Then btnOnOff.Text = "OFF"
-        If Nenable = 0 And max > 0 Then btnOnOff.Text = "ON"
+        If Ndisable = 0 And Nenable > 0 Then btnOnOff.Text = "OFF"
+        If Nenable = 0 And Ndisable > 0 Then btnOnOff.Text = "ON"
 
         If lstCheck.SelectedItems.Count > 1 Then
             btnAdd.Enabled = False
@@ -307,19 +307,19 @@ Partial Class Form1
         Dim cms As ContextMenuStrip
         cms = sender
         Dim item As ToolStripMenuItem
-        Dim stlct As Integer
+        Dim menuPos As Integer
 
         ' The clicked entry is found by its Selected state, giving a 1-based position.
         For n As Integer = 0 To cms.Items.Count - 1
             item = cms.Items(n)
             If item.Selected Then
-                stlct = n + 1
-                If item.Text = "更新履歴の表示" Then stlct = 7
+                menuPos = n + 1
+                If item.Text = "更新履歴の表示" Then menuPos = 7
                 Exit For
             End If
         Next
         ContextMenuStrip2.Close()
-        Select Case stlct
+        Select Case menuPos
             Case 1
                 btnEdit_Click(sender, e)
             Case 2
@@ -336,21 +336,21 @@ Partial Class Form1
                 AlertTest(URLIndex)
             Case 6
                 Dim pgf, pgf1 As String
-                Dim stlct1 As Integer = 0
+                Dim copyFlags As Integer = 0
                 pgf = OldPageDir & "WebPage" & URLIndex.ToString & ".html"
                 pgf1 = pgf.Replace(".html", ".mht")
-                ' stlct1 is a bit set: 1 = the .html copy exists, 2 = a .mht exists, or else a
+                ' copyFlags is a bit set: 1 = the .html copy exists, 2 = a .mht exists, or else a
                 ' .pdf. With only bit 1 set, the .html opens unchanged.
-                If My.Computer.FileSystem.FileExists(pgf) Then stlct1 = 1
+                If My.Computer.FileSystem.FileExists(pgf) Then copyFlags = 1
                 If My.Computer.FileSystem.FileExists(pgf1) Then
-                    stlct1 = stlct1 + 2
+                    copyFlags = copyFlags + 2
                 Else
                     pgf1 = pgf1.Replace(".mht", ".pdf")
-                    If My.Computer.FileSystem.FileExists(pgf1) Then stlct1 = stlct1 + 2
+                    If My.Computer.FileSystem.FileExists(pgf1) Then copyFlags = copyFlags + 2
                 End If
-                If stlct1 = 2 Then
+                If copyFlags = 2 Then
                     pgf = pgf1
-                ElseIf stlct1 = 3 Then
+                ElseIf copyFlags = 3 Then
                     Dim sdlg As New SelectOneDialog
                     sdlg.RadioButton1.Checked = True
                     sdlg.ShowDialog()

@@ -267,7 +267,7 @@ Partial Friend Class Form1
     'URL確認開始
     Private Sub WebPageDLStart()
 
-        Dim Msg As String, i As Integer, w As Integer = 0, hr As Integer
+        Dim Msg As String, i As Integer, w As Integer = 0, pauseDay As Integer
 
         Dim CheckMsg As String = GetNetworkStatus("")
         If CheckMsg <> "" Then
@@ -328,7 +328,7 @@ Partial Friend Class Form1
                                 Dim tnow As Date = Now
                                 ' Gives 1 for Sunday up to 7 for Saturday, to match the day digit
                                 ' of a pause setting. The digit 8 means every day.
-                                Dim hw As Integer = tnow.DayOfWeek + 1
+                                Dim nowDay As Integer = tnow.DayOfWeek + 1
                                 ' Hours and minutes are not zero-padded, e.g. 9:05 becomes "9:5",
                                 ' which TimeSpan.Parse still reads as 09:05.
                                 Dim tm As String = tnow.TimeOfDay.Hours & ":" & tnow.TimeOfDay.Minutes
@@ -338,56 +338,56 @@ Partial Friend Class Form1
                                 ' non-numeric value throws out of this method. The start time is
                                 ' inclusive. The first matching period marks the entry Paused and
                                 ' skips it.
-                                hr = Integer.Parse(.PauseTime1.Substring(0, 1))
-                                If hr = 8 Or hr = hw Then
+                                pauseDay = Integer.Parse(.PauseTime1.Substring(0, 1))
+                                If pauseDay = 8 Or pauseDay = nowDay Then
                                     Dim et As String = .PauseTime1.Substring(8, 5)
                                     If (ts >= TimeSpan.Parse(.PauseTime1.Substring(2, 5))) And (TimeCompare(tm, et) < 0) Then
                                         .Paused = True
                                         Continue For
                                     End If
                                 End If
-                                hr = Integer.Parse(.PauseTime2.Substring(0, 1))
-                                If hr = 8 Or hr = hw Then
+                                pauseDay = Integer.Parse(.PauseTime2.Substring(0, 1))
+                                If pauseDay = 8 Or pauseDay = nowDay Then
                                     Dim et As String = .PauseTime2.Substring(8, 5)
                                     If (ts >= TimeSpan.Parse(.PauseTime2.Substring(2, 5))) And (TimeCompare(tm, et) < 0) Then
                                         .Paused = True
                                         Continue For
                                     End If
                                 End If
-                                hr = Integer.Parse(.PauseTime3.Substring(0, 1))
-                                If hr = 8 Or hr = hw Then
+                                pauseDay = Integer.Parse(.PauseTime3.Substring(0, 1))
+                                If pauseDay = 8 Or pauseDay = nowDay Then
                                     Dim et As String = .PauseTime3.Substring(8, 5)
                                     If (ts >= TimeSpan.Parse(.PauseTime3.Substring(2, 5))) And (TimeCompare(tm, et) < 0) Then
                                         .Paused = True
                                         Continue For
                                     End If
                                 End If
-                                hr = Integer.Parse(.PauseTime4.Substring(0, 1))
-                                If hr = 8 Or hr = hw Then
+                                pauseDay = Integer.Parse(.PauseTime4.Substring(0, 1))
+                                If pauseDay = 8 Or pauseDay = nowDay Then
                                     Dim et As String = .PauseTime4.Substring(8, 5)
                                     If (ts >= TimeSpan.Parse(.PauseTime4.Substring(2, 5))) And (TimeCompare(tm, et) < 0) Then
                                         .Paused = True
                                         Continue For
                                     End If
                                 End If
-                                hr = Integer.Parse(.PauseTime5.Substring(0, 1))
-                                If hr = 8 Or hr = hw Then
+                                pauseDay = Integer.Parse(.PauseTime5.Substring(0, 1))
+                                If pauseDay = 8 Or pauseDay = nowDay Then
                                     Dim et As String = .PauseTime5.Substring(8, 5)
                                     If (ts >= TimeSpan.Parse(.PauseTime5.Substring(2, 5))) And (TimeCompare(tm, et) < 0) Then
                                         .Paused = True
                                         Continue For
                                     End If
                                 End If
-                                hr = Integer.Parse(.PauseTime6.Substring(0, 1))
-                                If hr = 8 Or hr = hw Then
+                                pauseDay = Integer.Parse(.PauseTime6.Substring(0, 1))
+                                If pauseDay = 8 Or pauseDay = nowDay Then
                                     Dim et As String = .PauseTime6.Substring(8, 5)
                                     If (ts >= TimeSpan.Parse(.PauseTime6.Substring(2, 5))) And (TimeCompare(tm, et) < 0) Then
                                         .Paused = True
                                         Continue For
                                     End If
                                 End If
-                                hr = Integer.Parse(.PauseTime7.Substring(0, 1))
-                                If hr = 8 Or hr = hw Then
+                                pauseDay = Integer.Parse(.PauseTime7.Substring(0, 1))
+                                If pauseDay = 8 Or pauseDay = nowDay Then
                                     Dim et As String = .PauseTime7.Substring(8, 5)
                                     If (ts >= TimeSpan.Parse(.PauseTime7.Substring(2, 5))) And (TimeCompare(tm, et) < 0) Then
                                         .Paused = True

@@ -71,7 +71,6 @@ Partial Friend Class Form1
 
     Private Sub SaveSettings(Optional ByVal inif As String = "")
         Dim i As Integer
-        Dim MyRep1 As String = ""
         Me.Cursor = Cursors.WaitCursor
         Dim MyText = "[Check]" & vbCrLf
         MyText = MyText & "NURL=" & NURL.ToString & vbCrLf

@@ -153,15 +153,13 @@ Partial Friend Class Form1
 
         '標準ブラウザーのパス確認
         'ローカルフォルダーにHTMLファイルを生成し、関連付けられた実行ファイルを調べる
-        Dim defaultBrowser As String
         ' The file is written only once and then reused; only its extension matters for finding
         ' the associated program.
         If Not My.Computer.FileSystem.FileExists(AppDataDir & "test.html") Then
             File.WriteAllText(AppDataDir & "test.html", "file to get the default web browser", Encoding.UTF8)
         End If
-        defaultBrowser = FindExeFile(AppDataDir & "test.html")
         'デフォルトのウェブブラウザーのパス
-        DefaultWebBrowser = defaultBrowser
+        DefaultWebBrowser = FindExeFile(AppDataDir & "test.html")
 
         'サインアウト時、電源OFF時のイベントハンドラを追加
         AddHandler SystemEvents.SessionEnding, AddressOf SystemEvents_SessionEnding
@@ -172,12 +170,12 @@ Partial Friend Class Form1
         'フォームの大きさを復元
         Me.Width = CInt(ReadIniSetting(FormSizePath, "MainForm", "Width", "740"))
         '暴走対策
-        If Me.Width < 700 Or CInt(Me.Width) > CInt(Screen.PrimaryScreen.Bounds.Width) _
+        If Me.Width < 700 Or Me.Width > Screen.PrimaryScreen.Bounds.Width _
         Then Me.Width = 740
 
         Me.Height = CInt(ReadIniSetting(FormSizePath, "MainForm", "Height", "700"))
         '暴走対策
-        If Me.Height < 600 Or CInt(Me.Height) > CInt(Screen.PrimaryScreen.Bounds.Height) _
+        If Me.Height < 600 Or Me.Height > Screen.PrimaryScreen.Bounds.Height _
         Then Me.Height = 700
 
         'btnDeleteの文字を変える

@@ -242,7 +242,7 @@ Module Module1
             If p > 0 And p1 > p Then
                 fld = wp.Substring(p + 1, p1 - p - 1).Trim
 
-                fld = fld.Replace("'", ChrW(34))
+                fld = fld.Replace("'", Qt)
                 fld = fld.TrimStart(ChrW(34))
 
                 p = fld.IndexOf(ChrW(34))
@@ -399,7 +399,7 @@ Module Module1
         t = Regex.Replace(t, "<(script|style)[\s\S]+?</\1>", " ", RegexOptions.IgnoreCase)    'Remove scripts (2014/3/13)
         ' Only these exact forms become CRLF. Forms with a space or attributes, such as <br /> or
         ' <br class=x>, fall to the next line and become a space.
-        t = Regex.Replace(t, "<(br|br/|/br|/p|/tr|/table|/div|/li|/h\d)>", ChrW(13) & ChrW(10), RegexOptions.IgnoreCase) '2015/5/14 </table> is added
+        t = Regex.Replace(t, "<(br|br/|/br|/p|/tr|/table|/div|/li|/h\d)>", vbCrLf, RegexOptions.IgnoreCase) '2015/5/14 </table> is added
 
         t = Regex.Replace(t, "<[\s\S]+?>", " ")     'Remove all tah between < >
 
@@ -413,7 +413,7 @@ Module Module1
     Public Function ExtractRegion(t As String, rtop As Integer, rbtm As Integer, topphr As String, btmphr As String, rmin As Boolean) As String
         'Extract region from web page
         Dim p, p1, ln As Integer
-        Dim lineBreak As String = ChrW(13) + ChrW(10)
+        Dim lineBreak As String = vbCrLf
 
         p = -1 : p1 = -1
 
@@ -422,9 +422,9 @@ Module Module1
             ' typed in a phrase is replaced by it.
             If t.IndexOf(lineBreak) = -1 Then
                 If t.IndexOf(ChrW(13)) > -1 Then
-                    lineBreak = ChrW(13)
+                    lineBreak = vbCr
                 Else
-                    lineBreak = ChrW(10)
+                    lineBreak = vbLf
                 End If
             End If
 
@@ -660,8 +660,8 @@ Module Module1
         'Check latest version of the appication
         Dim p, p1 As Integer
         Dim vercheck As String
-        Dim wd, t, bc As String
-        Dim v1, v2 As Integer
+        Dim wd, t, updateNotes As String
+        Dim listedSize, downloadedSize As Integer
 
         Dim fvi As FileVersionInfo = FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly.Location)
         Dim wc As New TimeoutWebClient
@@ -680,29 +680,29 @@ Module Module1
 
                 If New System.Version(vercheck) > New System.Version(fvi.FileVersion) Then
 
-                    bc = "" : p = t.IndexOf("<strong>- 追加説明")
+                    updateNotes = "" : p = t.IndexOf("<strong>- 追加説明")
                     If p > 0 Then
                         p = t.IndexOf("<br/>", p)
                         If p > 0 Then
                             p += 5
                             p1 = t.IndexOf("</p>", p)
                             If p1 > 0 Then
-                                bc = t.Substring(p, p1 - p).Trim.Replace("<br>", vbCrLf)
+                                updateNotes = t.Substring(p, p1 - p).Trim.Replace("<br>", vbCrLf)
                             End If
                         End If
                     End If
                     '2022/3/13
                     p = t.IndexOf("Byte")
-                    ' v1 is the size shown in the listing text just before "Byte"; v2 is the
-                    ' length of the file actually downloaded.
+                    ' listedSize is the size shown in the listing text just before "Byte";
+                    ' downloadedSize is the length of the file actually downloaded.
                     If p > 0 Then
                         p1 = t.LastIndexOf("/", p)
                         If p1 > 0 Then
                             wd = t.Substring(p1 + 1, p - p1 - 1).Replace("&nbsp;", "")
                             Try
-                                v1 = CInt(Single.Parse(wd))
+                                listedSize = CInt(Single.Parse(wd))
                             Catch ex As Exception
-                                v1 = 0
+                                listedSize = 0
                             End Try
                         End If
                     End If
@@ -727,9 +727,9 @@ Module Module1
                         If t <> "" Then
                             Try
                                 Dim b() As Byte = wc.DownloadData(t)
-                                v2 = b.Length
+                                downloadedSize = b.Length
                             Catch ex As Exception
-                                v2 = 0
+                                downloadedSize = 0
                             End Try
 
                         End If
@@ -740,9 +740,9 @@ Module Module1
 
                     ' The prompt appears only when either size is unknown (0) or both agree; a
                     ' mismatch shows nothing.
-                    If v1 = 0 Or v2 = 0 Or v1 = v2 Then
+                    If listedSize = 0 Or downloadedSize = 0 Or listedSize = downloadedSize Then
                         t = My.Resources.New_Version & " (" & fvi.FileVersion & " --> " & vercheck & ")"
-                        If bc <> "" Then t = t & vbCrLf & "[更新事項]" & vbCrLf & bc.Replace("。", "。" & vbCrLf)
+                        If updateNotes <> "" Then t = t & vbCrLf & "[更新事項]" & vbCrLf & updateNotes.Replace("。", "。" & vbCrLf)
                         If MyMsgBox(t, MsgBoxStyle.YesNo, AppName) = MsgBoxResult.Yes Then
 
                             Process.Start(wd)
@@ -781,7 +781,7 @@ Module Module1
         If File.Exists(LogFilePath) Then
             Try
                 txt = File.ReadAllText(LogFilePath, Encoding.UTF8)
-                If txt <> "" Then txt = ChrW(13) & ChrW(10) & txt
+                If txt <> "" Then txt = vbCrLf & txt
             Catch ex As Exception
 
             End Try
@@ -805,8 +805,8 @@ Module Module1
                 MyMsgBox(ex.Message)
             End If
             If CheckLog Then
-                WriteLog("!!!! Thread Error !!!! at " & Now.ToString("yyyy/MM/dd HH:mm:ss") & ChrW(13) & ChrW(10) & _
-                          ex.ToString & ChrW(13) & ChrW(10) & ChrW(13) & ChrW(10))
+                WriteLog("!!!! Thread Error !!!! at " & Now.ToString("yyyy/MM/dd HH:mm:ss") & vbCrLf & _
+                          ex.ToString & vbCrLf & vbCrLf)
             End If
         End If
     End Sub
@@ -819,8 +819,8 @@ Module Module1
             End If
 
             If CheckLog Then
-                WriteLog("!!!! Unhandled Error !!!! at " & Now.ToString("yyyy/MM/dd HH:mm:ss") & ChrW(13) & ChrW(10) & _
-                      ex.ToString & ChrW(13) & ChrW(10) & ChrW(13) & ChrW(10))
+                WriteLog("!!!! Unhandled Error !!!! at " & Now.ToString("yyyy/MM/dd HH:mm:ss") & vbCrLf & _
+                      ex.ToString & vbCrLf & vbCrLf)
             End If
         End If
     End Sub
@@ -867,12 +867,12 @@ Module Module1
             End If
 
             If robots Then
-                t = "Error: ロボットからのアクセスとみなされwebページの取得が拒否されました。" + ChrW(13) + ChrW(10) +
-                    "ページ取得の方法を「内容」優先、または形式を「画面テキスト」に変更するか、" + ChrW(13) + ChrW(10) +
-                    "または、しばらく経ってから再度試みてください。" + ChrW(13) + ChrW(10)
+                t = "Error: ロボットからのアクセスとみなされwebページの取得が拒否されました。" + vbCrLf +
+                    "ページ取得の方法を「内容」優先、または形式を「画面テキスト」に変更するか、" + vbCrLf +
+                    "または、しばらく経ってから再度試みてください。" + vbCrLf
             Else
                 If t.Contains("Access Denied") Then
-                    t = "Error: 「速度」優先モードでのアクセスが拒否されました。" & ChrW(13) & ChrW(10)
+                    t = "Error: 「速度」優先モードでのアクセスが拒否されました。" & vbCrLf
                 Else
                     ' t cannot be empty here because of the blank check above, so Substring(0, 1)
                     ' does not throw.
@@ -883,15 +883,15 @@ Module Module1
                     If enc = "" Or (p < 32 And p <> 9 And p <> 10 And p <> 13) Then
 
                         t = "Error: webサーバーから送られてきたデータの形式が不正です (エンコード = " & enc & ", 先頭文字コード = " &
-                                Asc(t.Substring(0, 1)).ToString & ")" & ChrW(13) & ChrW(10)
+                                Asc(t.Substring(0, 1)).ToString & ")" & vbCrLf
 
                     End If
 
                 End If
 
                 If t.StartsWith("Error") Then
-                    t = t + "このサイトにアクセスするためには、ページ取得の方法を「内容」優先、" & ChrW(13) & ChrW(10) & _
-                              "または、形式を「画面テキスト」に変更して下さい。" & ChrW(13) & ChrW(10)
+                    t = t + "このサイトにアクセスするためには、ページ取得の方法を「内容」優先、" & vbCrLf & _
+                              "または、形式を「画面テキスト」に変更して下さい。" & vbCrLf
                 End If
             End If
 
@@ -971,7 +971,7 @@ Module Module1
         ' The dialog has only OK and Cancel buttons; their captions change per style, and OK
         ' always maps to Ok or Yes. Question style shows Add and Overwrite, returned as Yes and
         ' No.
-        Select Case CInt(answer)
+        Select Case answer
             Case MsgBoxStyle.OkCancel
                 md.btnOK.Text = My.Resources.Dialog_OK
                 md.btnCancel.Text = My.Resources.Dialog_Cancel
@@ -1003,7 +1003,7 @@ Module Module1
         md.ShowDialog()
         md.Dispose()
 
-        Select Case CInt(answer)
+        Select Case answer
             Case MsgBoxStyle.OkCancel
                 If md.DialogResult = DialogResult.OK Then t = MsgBoxResult.Ok Else t = MsgBoxResult.Cancel
             Case MsgBoxStyle.OkOnly
@@ -1029,7 +1029,7 @@ Module Module1
 
     '2022/6/26 Input Dialog
     Public Function MyInputBox(prmt As String, title As String, dflt As String) As String
-        Dim dr As String
+        Dim dr As DialogResult
         Dim md As New InputDialog
 
         md.Text = title
@@ -1038,12 +1038,12 @@ Module Module1
         md.StartPosition = FormStartPosition.CenterParent
         InputText = dflt
         md.ShowDialog()
-        dr = CInt(md.DialogResult)
+        dr = md.DialogResult
         md.Dispose()
 
-        ' Only DialogResult.OK (1) returns InputText, which starts as dflt. Any other close
+        ' Only DialogResult.OK returns InputText, which starts as dflt. Any other close
         ' returns "", which callers cannot tell apart from an emptied input.
-        If dr = 1 Then
+        If dr = DialogResult.OK Then
             Return InputText
         Else
             Return ""
@@ -1146,9 +1146,9 @@ Module Module1
             If CancelGetWebPage Then
                 wp = "Cancel: Webページのダウンロードがキャンセルされました。"
             ElseIf sw.Elapsed.Seconds >= timeout Then
-                wp = "Error: 一定時間経過しても応答がありません。" & ChrW(13) & ChrW(10) & "ページ取得の方法を「速度」から「内容」に変更してみて下さい。"
+                wp = "Error: 一定時間経過しても応答がありません。" & vbCrLf & "ページ取得の方法を「速度」から「内容」に変更してみて下さい。"
             Else
-                wp = "Error: " & ex.Message & ChrW(13) & ChrW(10) & "ページ取得の方法を「内容」優先に変更してみて下さい。"
+                wp = "Error: " & ex.Message & vbCrLf & "ページ取得の方法を「内容」優先に変更してみて下さい。"
             End If
 
         Catch ex As TimeoutException
@@ -1160,10 +1160,10 @@ Module Module1
             If inner.Contains("接続済みのホストが応答しなかった") Then
                 wp = "Error: このサイトは、「速度」優先モードに対応していません。"
             Else
-                wp = "Error: " & ex2.Message & ChrW(13) & ChrW(10) & inner
+                wp = "Error: " & ex2.Message & vbCrLf & inner
             End If
 
-            wp = wp & ChrW(13) & ChrW(10) & "ページ取得の方法を「内容」優先に変更してみて下さい。"
+            wp = wp & vbCrLf & "ページ取得の方法を「内容」優先に変更してみて下さい。"
 
         Finally
             ' Disposing the client disposes its handler too.

@@ -1,5 +1,5 @@
 Public Class PauseTimeZone
-    Private Sub TimeZone_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub PauseTimeZone_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Index 0 of DayStr is blank for "no pause", 1 to 7 come from WeekdayName, and 8 is the
         ' every-day entry. The stored day index is this list position.
         Dim i As Integer, DayStr(8), JHourStr(23), JMinutesStr(59), JHour24Str(24) As String
@@ -109,11 +109,6 @@ Public Class PauseTimeZone
             cmbFromMin7.Text = .PauseTime7.Substring(5, 2)
             cmbToHour7.Text = .PauseTime7.Substring(8, 2)
             cmbToMin7.Text = .PauseTime7.Substring(11, 2)
-            cmbDay4.SelectedIndex = Integer.Parse(.PauseTime4.Substring(0, 1))
-            cmbFromHour4.Text = .PauseTime4.Substring(2, 2)
-            cmbFromMin4.Text = .PauseTime4.Substring(5, 2)
-            cmbToHour4.Text = .PauseTime4.Substring(8, 2)
-            cmbToMin4.Text = .PauseTime4.Substring(11, 2)
             chkResetAfterPause.Checked = .ResetAfterPause
         End With
     End Sub

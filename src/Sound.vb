@@ -117,7 +117,7 @@ Public Class Sound
         Me.Dispose()
     End Sub
 
-    Private Sub btnSound_Click(sender As Object, e As EventArgs) Handles btnFind.Click
+    Private Sub btnFind_Click(sender As Object, e As EventArgs) Handles btnFind.Click
         'ファイルを開くダイアログの表示
         Dim dialog As New OpenFileDialog()
 
@@ -142,7 +142,7 @@ Public Class Sound
 
         'OKボタンがクリックされたとき、選択したファイル名を表示する
         Dim result As DialogResult = dialog.ShowDialog()
-        If result = CType(-1, DialogResult) Or result = DialogResult.OK Then
+        If result = DialogResult.OK Then
 
             txtSound.Text = dialog.FileName
         End If

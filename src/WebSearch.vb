@@ -24,11 +24,11 @@ Public Class WebSearch
         btnForward.Enabled = False
 
         Try
-            Dim URL As String = txtURL.Text
+            Dim address As String = txtURL.Text
             InitializeAsync()
             WV2NavCompleted = False
             ' A blank or malformed address makes New Uri throw; the message is shown.
-            WebView21.Source = New Uri(URL)
+            WebView21.Source = New Uri(address)
         Catch ex As Exception
             System.Windows.MessageBox.Show(ex.Message)
         End Try
