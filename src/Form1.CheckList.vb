@@ -118,7 +118,8 @@ Partial Class Form1
         Dim i, Ndisable, Nenable As Integer
         Ndisable = 0
         Nenable = 0
-        ' Ndisable counts disabled entries and Nenable counts enabled ones. List index i is URL(i + 1).
+        ' Ndisable counts disabled entries and Nenable counts enabled ones. List index i is
+        ' URL(i + 1).
         For Each i In lstCheck.SelectedIndices
             If URL(i + 1).NoCheck = True Then
                 Ndisable = Ndisable + 1

@@ -365,8 +365,8 @@ Partial Friend Class Form1
             ''移動分だけ下げる
             nPassed = 0
             ' Each numbered entry the moved item passes goes down one place and gains one number,
-            ' and nPassed counts them. An item "(7)" passing "(5)" and "(6)" leaves them as "(6)" and
-            ' "(7)" and becomes "(5)".
+            ' and nPassed counts them. An item "(7)" passing "(5)" and "(6)" leaves them as "(6)"
+            ' and "(7)" and becomes "(5)".
             For nn = m To k + 1 Step -1
                 URL(nn) = URL(nn - 1)
                 lstCheck.Items(nn - 1) = lstCheck.Items(nn - 2)

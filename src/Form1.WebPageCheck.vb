@@ -97,8 +97,8 @@ RepeatCheck:
 
         For i = PageStart To PageEnd
             ' During a manual check, messages are pumped so that a stop request, shown by cmdExit
-            ' being disabled, is seen. Setting DoneCount to AllCount makes the end of the method stop
-            ' all threads.
+            ' being disabled, is seen. Setting DoneCount to AllCount makes the end of the method
+            ' stop all threads.
             If CheckNow Then
                 Application.DoEvents()
                 If Not cmdExit.Enabled Then

@@ -26,8 +26,8 @@ Public Class Form1Tests
         Global.WebCheckM.My.MyProject.Forms.Form1.Dispose()
     End Sub
 
-    ' Builds the edit graph and walks it back from the far corner as WebPageCheck does, returning the
-    ' positions marked yellow (only in the new line) and cyan (only in the old line).
+    ' Builds the edit graph and walks it back from the far corner as WebPageCheck does, returning
+    ' the positions marked yellow (only in the new line) and cyan (only in the old line).
     <Fact>
     Public Sub EditGraphWalkMarksExactlyTheChangedCharacters()
         Dim oldStr = "在庫: あり (3個)", newStr = "在庫: なし (13個)"
