@@ -178,7 +178,6 @@ Module Module1
     Public UpdHist As String                'Update history
 
     Public Cts As Threading.CancellationTokenSource 'Cancel webpage downloading (v 9.1)
-    Public EncName As String                'Encode type (HttpClient, ver. 8.1)
 
     Private Const URLMON_OPTION_USERAGENT As Integer = &H10000001
     Private Const URLMON_OPTION_USERAGENT_REFRESH As Integer = &H10000002
@@ -839,16 +838,16 @@ Module Module1
         If PdfFilePath <> "" Then
 
         ElseIf speed Then
-            ' EncName carries the encoding in and out. It is seeded with the caller's value,
+            ' This call's EncName carries the encoding in and out, seeded with the caller's value,
             ' replaced by the charset read from the page, and then copied back into the ByRef enc.
-            EncName = enc   '2022/1/1 HttpClient
-            Dim webTask As Task(Of String) = GetWebPageByHttpClient(addr, enc, nocch, timeout, usnm, pswd) '2020/5/26
+            Dim EncName As New Runtime.CompilerServices.StrongBox(Of String)(enc)   '2022/1/1 HttpClient
+            Dim webTask As Task(Of String) = GetWebPageByHttpClient(addr, enc, EncName, nocch, timeout, usnm, pswd) '2020/5/26
             ' Blocks the calling thread until the download ends. The awaits inside use
             ' ConfigureAwait(False), so their continuations do not need this thread, and the wait
             ' does not deadlock when called from the UI thread.
             webTask.Wait()
             t = webTask.Result
-            enc = EncName
+            enc = EncName.Value
 
             If t.StartsWith("Error") Or t.StartsWith("Cancel") Then Return t
 
@@ -1079,7 +1078,7 @@ Module Module1
     End Sub
 
     '2022/12/25 ver 10.1 HttpClient
-    Private Async Function GetWebPageByHttpClient(addr As String, enc As String, nocch As Boolean, timeout As Integer, Optional usnm As String = "", Optional pswd As String = "") As Task(Of String)
+    Private Async Function GetWebPageByHttpClient(addr As String, enc As String, EncName As Runtime.CompilerServices.StrongBox(Of String), nocch As Boolean, timeout As Integer, Optional usnm As String = "", Optional pswd As String = "") As Task(Of String)
         ' Cts is replaced on each call and kept in a shared field so a cancel elsewhere can reach
         ' the running download. A second concurrent call replaces the first call's source.
         Dim hth As HttpClientHandler, htc As HttpClient
@@ -1135,9 +1134,9 @@ Module Module1
             If enc = "" Then enc = "utf-8"
             wp = Text.Encoding.GetEncoding(enc).GetString(bin)
 
-            EncName = GetEncodeType(wp)
+            EncName.Value = GetEncodeType(wp)
 
-            If EncName <> "" And EncName <> enc Then wp = Text.Encoding.GetEncoding(EncName).GetString(bin)
+            If EncName.Value <> "" And EncName.Value <> enc Then wp = Text.Encoding.GetEncoding(EncName.Value).GetString(bin)
 
         Catch ex As OperationCanceledException
 

@@ -47,6 +47,29 @@ Public Class CheckTests
         End Using
     End Sub
 
+    ' Speed pages of one pass are fetched at the same time, and each keeps its own charset: the first
+    ' page's request is closed unanswered after the second page was read, and its stored charset stays.
+    <Fact>
+    Public Sub CheckNowKeepsEachPagesCharset()
+        Dim first As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0), second As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        first.Start() : second.Start()
+        Task.Run(Sub()
+                     Using a = first.AcceptTcpClient(), b = second.AcceptTcpClient()
+                         Dim r As New StreamReader(b.GetStream())
+                         Do While r.ReadLine() <> "" : Loop
+                         Dim page = Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Connection: close" & vbCrLf & vbCrLf & "<html><head><meta charset=utf-8></head><body>2</body></html>")
+                         b.GetStream().Write(page, 0, page.Length)
+                         b.Close()
+                         Threading.Thread.Sleep(1000)
+                     End Using
+                 End Sub)
+        Using f = Start("URLAdr=http://" & first.LocalEndpoint.ToString() & "/" & vbCrLf & "EncodeType=euc-jp", "URLAdr=http://" & second.LocalEndpoint.ToString() & "/")
+            Invoke(f, "cmdCheckNow_Click")
+            Assert.Equal({"euc-jp", "utf-8"}, {URL(1).EncodeType, URL(2).EncodeType})
+        End Using
+        first.Stop() : second.Stop()
+    End Sub
+
     ' A pass from Timer1 fetches the due page only: not the page due in an hour, nor the due
     ' page inside its every-day pause period. The start is logged, and the changed page's alert, with
     ' history, shows 履歴 again in the pop-up still open.
